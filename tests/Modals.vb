@@ -1,0 +1,44 @@
+Imports System.Reflection
+
+''' <summary>
+''' While it lives, hands each modal window that opens (a message box or a dialog) to the handler,
+''' from the window's own message loop, and keeps what each one said.
+''' </summary>
+Public Class Modals
+    Implements IDisposable
+
+    Private ReadOnly seen As New HashSet(Of Form)
+    Private ReadOnly timer As New Timer With {.Interval = 25}
+    Private ReadOnly handler As Action(Of Form)
+    Public ReadOnly Said As New List(Of String)
+
+    Public Sub New(handler As Action(Of Form))
+        Me.handler = handler
+        AddHandler timer.Tick, AddressOf Look
+        timer.Start()
+    End Sub
+
+    ''' <summary>Answers every modal window with the result, e.g. OK or Yes.</summary>
+    Public Shared Function Reply(result As DialogResult) As Modals
+        Return New Modals(Sub(f) f.DialogResult = result)
+    End Function
+
+    ''' <summary>A message box's text, or a window's caption.</summary>
+    Public Shared Function TextOf(f As Form) As String
+        Dim field = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Return If(field Is Nothing, f.Text, CStr(field.GetValue(f)))
+    End Function
+
+    Private Sub Look(sender As Object, e As EventArgs)
+        For Each f In Application.OpenForms.Cast(Of Form).ToList()
+            If f.Modal AndAlso f.Visible AndAlso seen.Add(f) Then
+                Said.Add(TextOf(f))
+                f.BeginInvoke(Sub() handler(f))
+            End If
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        timer.Dispose()
+    End Sub
+End Class
