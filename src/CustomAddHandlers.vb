@@ -7,7 +7,11 @@ Public Module CustomAddHandlers
                                               ByVal cols As List(Of String),
                                               Optional ByVal setBold As Boolean = False,
                                               Optional ByVal usePesoSign As Boolean = False,
-                                              Optional ByVal allowZero As Boolean = True) As DataGridViewCellFormattingEventHandler
+                                              Optional ByVal allowZero As Boolean = True,
+                                              Optional ByVal ThousandSeparator As Boolean = True,
+                                              Optional ByVal PadDecimalPlaces As Boolean = True) As DataGridViewCellFormattingEventHandler
+        ' N2 unless the caller drops the group separators or the trailing zeros.
+        Dim numberFormat = If(ThousandSeparator, "#,##0", "0") & If(PadDecimalPlaces, ".00", ".##")
 
         ' The handler keeps grid and cols, so attach it to that grid's CellFormatting event.
         Return Sub(sender As Object, ee As DataGridViewCellFormattingEventArgs)
@@ -27,24 +31,24 @@ Public Module CustomAddHandlers
                            If value < 0 Then
 
                                If usePesoSign = False Then
-                                   ee.Value = String.Format("({0:N2})", Double.Parse(result))
+                                   ee.Value = $"({Double.Parse(result).ToString(numberFormat)})"
                                    ee.CellStyle.ForeColor = Color.Red
                                Else
-                                   ee.Value = String.Format("₱ ({0:N2})", Double.Parse(result))
+                                   ee.Value = $"₱ ({Double.Parse(result).ToString(numberFormat)})"
                                    ee.CellStyle.ForeColor = Color.Red
                                End If
                            ElseIf value > 0 Then
                                If usePesoSign = False Then
-                                   ee.Value = Double.Parse(result).ToString("N2")
+                                   ee.Value = Double.Parse(result).ToString(numberFormat)
                                    ee.CellStyle.Format = "N2"
                                Else
-                                   ee.Value = "₱ " + Double.Parse(result).ToString("N2")
+                                   ee.Value = "₱ " + Double.Parse(result).ToString(numberFormat)
                                    ee.CellStyle.Format = "N2"
                                End If
                            Else
                                Dim zeroValue = 0.00
                                If allowZero = True Then
-                                   ee.Value = zeroValue.ToString("N2")
+                                   ee.Value = zeroValue.ToString(numberFormat)
                                Else
                                    ee.Value = "-"
                                End If
