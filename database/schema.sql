@@ -94,10 +94,12 @@ CREATE TABLE pbo_savingsdata (
 );
 
 -- An obligation request (OBR) from the Budget Office. obligationid is the OBR's id there, the
--- same number as id. budgetyear is a date (its year is the budget year).
+-- same number as id; transid is its transaction number (Trans#). budgetyear is a date (its year
+-- is the budget year).
 CREATE TABLE pbo_obligation (
   id INT AUTO_INCREMENT PRIMARY KEY,
   obligationid INT NOT NULL,
+  transid INT NOT NULL DEFAULT 0,
   allotmentid INT NOT NULL DEFAULT 0,
   registryid INT NOT NULL DEFAULT 0,
   userid INT NOT NULL DEFAULT 0,
@@ -121,15 +123,17 @@ CREATE TABLE pbo_obligation (
 
 -- The OBR list as the obligations screen shows it: the shown columns first, then the hidden ones.
 CREATE VIEW pbo_obligation_query AS
-SELECT o.id AS `Trans#`, o.obrnumber, o.dvnumber, o.dvdate, o.payee, o.particulars, o.totalamount,
+SELECT o.transid AS `Trans#`, o.obrnumber, o.dvnumber, o.dvdate, o.payee, o.particulars, o.totalamount,
        o.status, o.logdate, o.id, o.obligationid, o.allotmentid, o.registryid, o.userid,
        o.reviewofficerid, o.officeid, o.budgetyear, o.transdate, o.note, o.datetimeupdate
 FROM pbo_obligation o;
 
--- The account lines of an OBR. budgetyear is a year number; transidprogram is NULL on a line of a
--- regular account and names the program on a line of a PPA.
+-- The account lines of an OBR. obrqueueid is the line's id in the Budget Office's records, the
+-- same number as id. budgetyear is a year number; transidprogram is NULL on a line of a regular
+-- account and names the program on a line of a PPA.
 CREATE TABLE pbo_obligationqueue (
   id INT AUTO_INCREMENT PRIMARY KEY,
+  obrqueueid INT NOT NULL,
   obligationid INT NOT NULL,
   transid INT NOT NULL DEFAULT 0,
   userid INT NOT NULL DEFAULT 0,
@@ -141,6 +145,8 @@ CREATE TABLE pbo_obligationqueue (
   fundsourceid INT NOT NULL DEFAULT 0,
   orgid INT NOT NULL DEFAULT 0,
   officeid INT NOT NULL,
+  subofficeid INT NOT NULL DEFAULT 0,
+  fundid INT NOT NULL DEFAULT 0,
   budgetyear INT NOT NULL,
   obrnumber VARCHAR(50) NOT NULL,
   accountdetails VARCHAR(300) NOT NULL DEFAULT '',

@@ -1,7 +1,7 @@
 Partial Public Class CreateMultiVouchers
     Inherits System.Windows.Forms.Form
 
-    Private Sub CreateMultiVouchers_Load(sender As Object, e As EventArgs)
+    Private Sub CreateMultiVouchers_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         ' Rows are added by position, so the values passed in the load loop and in the TOTAL row
         ' must follow this column order exactly.
@@ -48,7 +48,7 @@ Partial Public Class CreateMultiVouchers
             ' ", ".
             VoucherNote.Text = String.Join(", ", Forms.ToArray())
 
-            Dim ObrData = pbo_obligationqueue.AsEnumerable.Where(Function(a) a("obrnumber").ToString = OBR.Value.Text).CopyToDataTable
+            Dim ObrData = pbo_obligationqueue.AsEnumerable.Where(Function(a) a("obrnumber").ToString = OBR.Value.Text.Substring(4)).CopyToDataTable
             If ObrData IsNot Nothing Then
                 Dim IDS As String = ""
                 For index As Integer = 0 To ObrData.Rows.Count - 1
@@ -224,11 +224,11 @@ Partial Public Class CreateMultiVouchers
     End Sub
     Private Sub ObrButtons_Click(sender As Object, e As EventArgs)
         Dim ObrButton As Button = DirectCast(sender, Button)
-        ' Buttons are matched to obligations by control Name. With no match, FirstOrDefault gives
-        ' a default pair whose Key is 0.
-        Dim Obr As Integer = Obligation.obrID.FirstOrDefault(Function(A) A.Value.Name = ObrButton.Name).Key
+        ' Buttons are matched to obligations by their OBR number, which the tag carries after
+        ' "OBR ". With no match, FirstOrDefault gives a default pair whose Key is 0.
+        Dim Obr As Integer = Obligation.obrID.FirstOrDefault(Function(A) A.Value.Text.Substring(4) = ObrButton.Text).Key
         Dim DetailsData = pbo_obligation.AsEnumerable.Where(Function(a) a("id") = Obr).FirstOrDefault
-        Dim OfficeDetails = gl_offices.AsEnumerable.Where(Function(a) a("id") = DetailsData!officeid).FirstOrDefault
+        Dim OfficeDetails = gl_offices.AsEnumerable.Where(Function(a) a("officeid") = DetailsData!officeid).FirstOrDefault
         Dim Spcfund As String = DetailsData!spcfundid.ToString
 
         OfficeName.Text = OfficeDetails!officedescription

@@ -101,7 +101,7 @@ Partial Public Class CreateMultiVouchers
                 For Each row As DataGridViewRow In TransactVoucherDG.Rows
                     Dim OBRQID = row.Cells("id").Value
                     If row.Index = dv.Rows.Count - 1 Then
-                    ElseIf row.Cells("id").Value > 0 AndAlso Not IsDBNull(row.Cells("disbursement").Value OrElse row.Cells("disbursement").Value > 0) Then
+                    ElseIf row.Cells("id").Value > 0 AndAlso Not IsDBNull(row.Cells("disbursement").Value) AndAlso row.Cells("disbursement").Value > 0 Then
                         Dim Acct_Type_ID As Integer
                         ' Account type is 1 when the row has no program transaction id and 2 when
                         ' it has one.
@@ -142,11 +142,11 @@ Partial Public Class CreateMultiVouchers
                         If AMOUNT = "" Then
                             DVAMOUNT = Nothing
                         Else
-                            DVAMOUNT = 0
+                            DVAMOUNT = AMOUNT
                         End If
 
-                        ' The queue's dvamount is set to this row's disbursement alone, replacing
-                        ' what was stored rather than adding to it.
+                        ' The queue's dvamount becomes what was stored plus this row's
+                        ' disbursement.
                         Dim amt As Double = 0
                         Dim DVTotal As Double
                         Dim result = row.Cells("disbursement").Value
@@ -162,7 +162,7 @@ Partial Public Class CreateMultiVouchers
                         'Dictionary method of adding data to MySql
                         Dim insertValueStr2 As New Dictionary(Of String, Object) From
                         {
-                            {"dvamount", amt}
+                            {"dvamount", DVTotal}
                         }
                         ' 1. UPDATING IN MYSQL
                         MySQLCore.MySql_ExecuteNonQueryString("pbo_obligationqueue", insertValueStr2, String.Format("id = {0}", OBRQID), False, Nothing, Nothing, False, Nothing)
@@ -177,7 +177,7 @@ Partial Public Class CreateMultiVouchers
                             Select New With {
                     .OBRNo = OBR,
                     .TotalAmount = g.Sum(Function(r) Convert.ToDecimal(r.Cells("amount").Value)),
-                    .TotalDisbursement = g.Sum(Function(r) Convert.ToDecimal(r.Cells("disbursement").Value.ToString())),
+                    .TotalDisbursement = g.Sum(Function(r) Convert.ToDecimal(If(IsDBNull(r.Cells("disbursement").Value), 0, r.Cells("disbursement").Value))),
                     .TotalBalance = g.Sum(Function(r) Convert.ToDecimal(r.Cells("balance").Value)),
                     .OBRID = g.First().Cells("obligationid").Value,
                     .ID = g.First().Cells("id").Value
@@ -234,7 +234,7 @@ Partial Public Class CreateMultiVouchers
                     Select New With {
             .OBRNo = OBR,
             .TotalAmount = g.Sum(Function(r) Convert.ToDecimal(r.Cells("amount").Value)),
-            .TotalDisbursement = g.Sum(Function(r) Convert.ToDecimal(r.Cells("disbursement").Value)),
+            .TotalDisbursement = g.Sum(Function(r) Convert.ToDecimal(If(IsDBNull(r.Cells("disbursement").Value), 0, r.Cells("disbursement").Value))),
             .TotalBalance = g.Sum(Function(r) Convert.ToDecimal(r.Cells("balance").Value)),
             .OBRID = g.First().Cells("obligationid").Value
             }
@@ -249,7 +249,7 @@ Partial Public Class CreateMultiVouchers
     ''' Checks the month and day typed in DVDate against the server year and sets errorCount, which
     ''' SaveBtn_Click reads.
     ''' </summary>
-    Private Sub DVDate_TextChanged()
+    Private Sub DVDate_TextChanged() Handles DVDate.TextChanged
         '*********************************************************** CHECKING DV DATE *********************************************************** 
         Dim Selecteddvdate As String = String.Format("{0}-{1}", serverdate.Year, DVDate.Text)
         Dim parsedDate As DateTime

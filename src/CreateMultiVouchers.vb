@@ -44,11 +44,10 @@ Partial Public Class CreateMultiVouchers
     Friend WithEvents Button1 As Button
 
     ''' <summary>
-    ''' ReadOnly lets only a constructor or field initializer assign this reference, and none is
-    ''' given here, so it stays Nothing until a constructor sets it. Elements can still be added or
-    ''' removed at any time, because only the reference is fixed.
+    ''' The ids of the tagged OBRs, filled by the load. ReadOnly fixes only the reference; elements
+    ''' can still be added or removed at any time.
     ''' </summary>
-    Private ReadOnly obrids As List(Of String)
+    Private ReadOnly obrids As New List(Of String)
     ''' <summary>
     ''' Dim at class level makes this field Private. As a Boolean it starts as False and keeps its
     ''' last value until code resets it.

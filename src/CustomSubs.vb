@@ -8,7 +8,9 @@ Public Module CustomSubs
         Return names.Where(Function(n) grid.Columns.Contains(n)).Select(Function(n) grid.Columns(n)).ToList()
     End Function
 
+    ''' <summary>Inserts the column at index, unless the grid already has one of its name.</summary>
     Private Sub Place(grid As DataGridView, column As DataGridViewColumn, index As Integer, width As Integer)
+        If grid.Columns.Contains(column.Name) Then Return
         column.Width = width
         grid.Columns.Insert(Math.Min(Math.Max(index, 0), grid.Columns.Count), column)
     End Sub
@@ -59,10 +61,13 @@ Public Module CustomSubs
         gridColumns = If(gridColumns, tableColumns)
         Dim rows = If(sortColumn Is Nothing, table.AsEnumerable(), table.AsEnumerable().OrderBy(Function(r) r(sortColumn)))
         For Each row In rows
-            Dim gridRow = grid.Rows(grid.Rows.Add())
+            ' The row is filled before it joins the grid, so no cell raises CellValueChanged.
+            Dim gridRow As New DataGridViewRow
+            gridRow.CreateCells(grid)
             For i = 0 To tableColumns.Length - 1
-                gridRow.Cells(gridColumns(i)).Value = row(tableColumns(i))
+                gridRow.Cells(grid.Columns(gridColumns(i)).Index).Value = row(tableColumns(i))
             Next
+            grid.Rows.Add(gridRow)
         Next
     End Sub
 

@@ -204,7 +204,9 @@ Public Class Obligation
                                                               End If
                                                           End If
 
-                                                      Else
+                                                      ElseIf Not Equals(ObligationDG.Rows(ee.RowIndex).Cells("chkbtn").Value, False) Then
+                                                          ' Mono raises CellValueChanged even for an unchanged value, so only a
+                                                          ' box that is not already cleared is cleared.
                                                           ObligationDG.Rows(ee.RowIndex).Cells("chkbtn").Value = False
                                                       End If
                                                   End Sub
@@ -442,6 +444,10 @@ Public Class Obligation
                                                deactivateopaque.Dispose()
                                            End Sub
 
+            ' Cleared so that only what this dialog changes comes back to the row.
+            dvnumber = ""
+            dvdate = ""
+            updatedstatus = Nothing
             deactivateopaque.Show()
             newForm.ShowDialog()
             AcctMain.Activate()

@@ -299,7 +299,8 @@ Partial Public Class ObligationQueue
                 ' balance and finalbalance, and the new disbursement starts at 0.
                 Dim finalBalance As Double = obl_amount - disb_amount
                 row_value(balanceColumnIndex) = finalBalance
-                row_value(dvColumnIndex) = 0
+                ' A Double, as Mono's grid parses what is typed into the cell's own type.
+                row_value(dvColumnIndex) = 0.0
                 row_value(finalbalanceColumnIndex) = finalBalance
 
                 TransactVoucherDG.Rows.Add(row_value)

@@ -172,47 +172,47 @@ ProceedEnd:
         loadform.Dispose()
     End Sub
 
-    Private Sub ReloadBtn_MouseEnter()
+    Private Sub ReloadBtn_MouseEnter() Handles ReturnBtn.MouseEnter
         ButtonLabel.Text = $"Return OBR {OBRNumber.Text}"
     End Sub
 
-    Private Sub ReloadBtn_MouseLeave()
+    Private Sub ReloadBtn_MouseLeave() Handles ReturnBtn.MouseLeave
         ButtonLabel.Text = ""
     End Sub
 
-    Private Sub ReloadBtn_GotFocus()
+    Private Sub ReloadBtn_GotFocus() Handles ReloadBtn.MouseEnter
         ButtonLabel.Text = $"Reload OBR {OBRNumber.Text}"
     End Sub
 
-    Private Sub ReloadBtn_LostFocus()
+    Private Sub ReloadBtn_LostFocus() Handles ReloadBtn.MouseLeave
         ButtonLabel.Text = ""
     End Sub
 
-    Private Sub forCancellationBtn_MouseEnter()
+    Private Sub forCancellationBtn_MouseEnter() Handles forCancellationBtn.MouseEnter
         ButtonLabel.Text = $"For Cancellation of OBR {OBRNumber.Text}"
     End Sub
 
-    Private Sub forCancellationBtn_MouseLeave()
+    Private Sub forCancellationBtn_MouseLeave() Handles forCancellationBtn.MouseLeave
         ButtonLabel.Text = ""
     End Sub
 
-    Private Sub CreateVoucherBtn_MouseEnter()
+    Private Sub CreateVoucherBtn_MouseEnter() Handles AddBtn.MouseEnter
         ButtonsLabelVouchers.Text = $"Create a new voucher document for OBR {OBRNumber.Text}."
     End Sub
 
-    Private Sub CreateVoucherBtn_MouseLeave()
+    Private Sub CreateVoucherBtn_MouseLeave() Handles AddBtn.MouseLeave
         ButtonsLabelVouchers.Text = ""
     End Sub
 
-    Private Sub ReloadVoucherBtn_MouseEnter()
+    Private Sub ReloadVoucherBtn_MouseEnter() Handles RefreshBtn.MouseEnter
         ButtonsLabelVouchers.Text = "Clear the form without applying any changes"
     End Sub
 
-    Private Sub ReloadVoucherBtn_MouseLeave()
+    Private Sub ReloadVoucherBtn_MouseLeave() Handles RefreshBtn.MouseLeave
         ButtonsLabelVouchers.Text = ""
     End Sub
 
-    Private Sub DVDate_TextChanged()
+    Private Sub DVDate_TextChanged() Handles DVDate.TextChanged
         ' Only month and day are typed; the year is always the server's current year. Example:
         ' server year 2025 and "03-15" give "2025-03-15", while "02-30" fails to parse.
         Dim dvDateText As String = $"{serverdate.Year}-{DVDate.Text}"

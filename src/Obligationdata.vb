@@ -50,10 +50,10 @@ Public Class Obligationdata
                 If row("ACCOUNT CODE") <> "TOTAL" Then
                     If acctid.Contains(row("acctid")) Then
                         For Each dgr As DataGridViewRow In DisbursementDG.Rows
-                            ' Every grid row with a matching acctid gets that account's balance of
-                            ' allotment.
+                            ' Every grid row with a matching acctid gets that account's allotment
+                            ' balance.
                             If dgr.Cells("acctid").Value = row("acctid") Then
-                                dgr.Cells("balance").Value = row("BALANCE OF ALLOTMENT")
+                                dgr.Cells("balance").Value = row("ALLOTMENT BALANCE")
                             End If
                         Next
                     End If

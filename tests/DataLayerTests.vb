@@ -63,13 +63,13 @@ Public Class DataLayerTests
     <Fact>
     Public Sub MainLoadsEveryCachedTableAndTheServerDate()
         TestDatabase.Exec("INSERT INTO gl_offices (officeid, officeaccronym, officedescription) VALUES (101, 'PGO', 'Governor')")
-        TestDatabase.Exec("INSERT INTO pbo_obligation (obligationid, budgetyear, obrnumber, officeid) VALUES (1, '2026-01-01', '0001', 101)")
+        TestDatabase.Exec("INSERT INTO pbo_obligation (obligationid, transid, budgetyear, obrnumber, officeid) VALUES (1, 7001, '2026-01-01', '0001', 101)")
         InitializeTables.Main()
         Dim serverNow As Date = TestDatabase.Query("SELECT NOW()").Rows(0)(0)
         Assert.InRange(InitializeTables.serverdate, serverNow.AddMinutes(-1), serverNow)
         Assert.Equal("PGO", InitializeTables.gl_offices.Rows(0)("officeaccronym"))
         Assert.Equal("0001", InitializeTables.pbo_obligation_query.Rows(0)("obrnumber"))
-        Assert.Equal(1, InitializeTables.pbo_obligation_query.Rows(0)("Trans#"))
+        Assert.Equal(7001, InitializeTables.pbo_obligation_query.Rows(0)("Trans#"))
         Assert.Equal(2, InitializeTables.gl_accounttype.Rows.Count)
         For Each table In {InitializeTables.gl_users, InitializeTables.gl_accounts, InitializeTables.gl_sectors,
                            InitializeTables.pbo_obligationqueue, InitializeTables.pbo_obligationqueue_query,
@@ -90,7 +90,7 @@ Public Class DataLayerTests
         TestDatabase.Exec("INSERT INTO pbo_augsourcedetail (augmentationid, officeid, detailid, accountid, amount, logdate) VALUES (2, 101, 1, 1, 200, '2026-03-10')")
         TestDatabase.Exec("INSERT INTO pbo_supplementaldata (approid, officeid, amount) VALUES (1, 101, 1000)")
         TestDatabase.Exec("INSERT INTO pbo_savingsdata (approid, officeid, amount) VALUES (1, 101, 300)")
-        TestDatabase.Exec("INSERT INTO pbo_obligationqueue (id, obligationid, acctid, registryid, officeid, budgetyear, obrnumber, amount, logdate) VALUES (1, 1, 1, 2, 101, 2026, '0001', 5000, '2026-03-01'), (2, 2, 1, 2, 101, 2026, '0002', 800, '2026-12-01')")
+        TestDatabase.Exec("INSERT INTO pbo_obligationqueue (id, obrqueueid, obligationid, acctid, registryid, officeid, budgetyear, obrnumber, amount, logdate) VALUES (1, 1, 1, 1, 2, 101, 2026, '0001', 5000, '2026-03-01'), (2, 2, 2, 1, 2, 101, 2026, '0002', 800, '2026-12-01')")
         TestDatabase.Exec("INSERT INTO pbo_obligationvoucherdetail (obrvoucherid, obrqueueid, acctid, officeid, registryid, dvamount, logdate) VALUES (1, 1, 1, 101, 2, 1200, '2026-03-05')")
 
         Dim report = New MySQLCore().MySQL_Datatable("reports_pbo_saob_sortoffices", New Dictionary(Of String, Object) From {

@@ -33,9 +33,22 @@ Public Class Modals
         For Each f In Application.OpenForms.Cast(Of Form).ToList()
             If f.Modal AndAlso f.Visible AndAlso seen.Add(f) Then
                 Said.Add(TextOf(f))
-                f.BeginInvoke(Sub() handler(f))
+                f.BeginInvoke(Sub() Handle(f))
             End If
         Next
+    End Sub
+
+    Private Sub Handle(f As Form)
+        handler(f)
+        ' Mono runs this inside its wait for the next message, so a closing dialog's loop only sees
+        ' that it may end when a real message comes: post an empty one.
+        If Not f.IsDisposed Then PostNull(f)
+    End Sub
+
+    Private Shared Sub PostNull(f As Form)
+        Dim xplat = GetType(Form).Assembly.GetType("System.Windows.Forms.XplatUI")
+        Dim post = xplat.GetMethod("PostMessage", BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Static)
+        post.Invoke(Nothing, {f.Handle, [Enum].ToObject(post.GetParameters()(1).ParameterType, 0), IntPtr.Zero, IntPtr.Zero})
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

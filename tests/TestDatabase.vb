@@ -23,8 +23,15 @@ Module TestDatabase
         Next
     End Sub
 
+    ''' <summary>Point, then load tests/sample.sql and cache the tables as the program's start does.</summary>
+    Public Sub LoadSample()
+        Point()
+        Exec(IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "sample.sql")))
+        InitializeTables.Main()
+    End Sub
+
     Public Sub Exec(sql As String)
-        Using connection As New MySqlConnection($"server=localhost;port=3306;user id={Name};password={Name};database={Name}")
+        Using connection As New MySqlConnection($"server=localhost;port=3306;user id={Name};password={Name};database={Name};Allow User Variables=true")
             connection.Open()
             Call New MySqlCommand(sql, connection).ExecuteNonQuery()
         End Using

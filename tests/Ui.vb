@@ -1,0 +1,72 @@
+Imports System.Reflection
+
+''' <summary>What a user does to a window, done from a test.</summary>
+Module Ui
+    Private Sub Raise(target As Control, method As String, e As EventArgs)
+        GetType(Control).GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {e})
+    End Sub
+
+    Public Sub Click(target As Control)
+        Raise(target, "OnClick", EventArgs.Empty)
+    End Sub
+
+    Public Sub Hover(target As Control, Optional leave As Boolean = False)
+        Raise(target, If(leave, "OnMouseLeave", "OnMouseEnter"), EventArgs.Empty)
+    End Sub
+
+    Public Sub Key(target As Control, code As Keys)
+        Raise(target, "OnKeyDown", New KeyEventArgs(code))
+    End Sub
+
+    ''' <summary>Marks the current cell edited, as a keystroke or click in it does under Windows (Mono never does).</summary>
+    Private Sub MarkDirty(grid As DataGridView)
+        GetType(DataGridView).GetField("isCurrentCellDirty", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(grid, True)
+    End Sub
+
+    ''' <summary>Types the text into the grid's cell and presses Enter, as in an amount cell.</summary>
+    Public Sub TypeAndEnter(grid As DataGridView, row As Integer, column As String, text As String)
+        grid.CurrentCell = grid.Rows(row).Cells(column)
+        ' A grid that edits on enter is already editing the cell.
+        If Not grid.IsCurrentCellInEditMode Then Assert.True(grid.BeginEdit(True), $"{column} is not editable")
+        grid.EditingControl.Text = text
+        MarkDirty(grid)
+        Raise(grid.EditingControl, "OnPreviewKeyDown", New PreviewKeyDownEventArgs(Keys.Enter))
+    End Sub
+
+    ''' <summary>
+    ''' Ticks or clears a check box cell as a click on it does under Windows: the cell becomes dirty
+    ''' and the grid says so (Mono 6.8 only toggles the editing value and raises nothing).
+    ''' </summary>
+    Public Sub Tick(grid As DataGridView, row As Integer, column As String, Optional value As Boolean = True)
+        grid.CurrentCell = grid.Rows(row).Cells(column)
+        grid.BeginEdit(True)
+        DirectCast(grid.CurrentCell, IDataGridViewEditingCell).EditingCellFormattedValue = value
+        MarkDirty(grid)
+        GetType(DataGridView).GetMethod("OnCurrentCellDirtyStateChanged", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Clicks a grid cell (a button cell opens what it opens).</summary>
+    Public Sub ClickCell(grid As DataGridView, row As Integer, column As String)
+        grid.CurrentCell = grid.Rows(row).Cells(column)
+        GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.NonPublic Or BindingFlags.Instance).
+            Invoke(grid, {New DataGridViewCellEventArgs(grid.Columns(column).Index, row)})
+    End Sub
+
+    ''' <summary>Lets the windows run their timers and paint for a while.</summary>
+    Public Sub Pump(Optional milliseconds As Integer = 150)
+        Dim until = Date.Now.AddMilliseconds(milliseconds)
+        Do
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Loop While Date.Now < until
+    End Sub
+
+    ''' <summary>The grid's rows, without the new-row placeholder.</summary>
+    Public Function RowsOf(grid As DataGridView) As List(Of DataGridViewRow)
+        Return grid.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).ToList()
+    End Function
+
+    Public Function Find(Of T As Control)(parent As Control, name As String) As T
+        Return DirectCast(parent.Controls.Find(name, True).First(), T)
+    End Function
+End Module
