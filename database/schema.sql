@@ -128,12 +128,12 @@ SELECT o.transid AS `Trans#`, o.obrnumber, o.dvnumber, o.dvdate, o.payee, o.part
        o.reviewofficerid, o.officeid, o.budgetyear, o.transdate, o.note, o.datetimeupdate
 FROM pbo_obligation o;
 
--- The account lines of an OBR. obrqueueid is the line's id in the Budget Office's records, the
--- same number as id. budgetyear is a year number; transidprogram is NULL on a line of a regular
--- account and names the program on a line of a PPA.
+-- The account lines of an OBR. budgetyear is a year number; transidprogram is NULL on a line of a
+-- regular account and names the program on a line of a PPA. obrqueueid is the line's id in the
+-- Budget Office's records, the same number as id; the columns from it on are read only by lookups,
+-- so they come after the ones the screens show.
 CREATE TABLE pbo_obligationqueue (
   id INT AUTO_INCREMENT PRIMARY KEY,
-  obrqueueid INT NOT NULL,
   obligationid INT NOT NULL,
   transid INT NOT NULL DEFAULT 0,
   userid INT NOT NULL DEFAULT 0,
@@ -141,14 +141,8 @@ CREATE TABLE pbo_obligationqueue (
   acctid INT NOT NULL,
   registryid INT NOT NULL,
   transidprogram INT NULL,
-  transidproject INT NOT NULL DEFAULT 0,
-  fundsourceid INT NOT NULL DEFAULT 0,
-  orgid INT NOT NULL DEFAULT 0,
   officeid INT NOT NULL,
-  subofficeid INT NOT NULL DEFAULT 0,
-  fundid INT NOT NULL DEFAULT 0,
   budgetyear INT NOT NULL,
-  obrnumber VARCHAR(50) NOT NULL,
   accountdetails VARCHAR(300) NOT NULL DEFAULT '',
   amount DECIMAL(15,2) NOT NULL DEFAULT 0,
   dvamount DECIMAL(15,2) NOT NULL DEFAULT 0,
@@ -156,7 +150,14 @@ CREATE TABLE pbo_obligationqueue (
   status VARCHAR(30) NOT NULL DEFAULT '',
   audited TINYINT NOT NULL DEFAULT 0,
   logdate DATETIME NOT NULL DEFAULT CURRENT_TIMESTAMP,
-  datetimeupdated DATETIME NOT NULL DEFAULT CURRENT_TIMESTAMP ON UPDATE CURRENT_TIMESTAMP
+  datetimeupdated DATETIME NOT NULL DEFAULT CURRENT_TIMESTAMP ON UPDATE CURRENT_TIMESTAMP,
+  obrqueueid INT NOT NULL,
+  obrnumber VARCHAR(50) NOT NULL,
+  transidproject INT NOT NULL DEFAULT 0,
+  fundsourceid INT NOT NULL DEFAULT 0,
+  orgid INT NOT NULL DEFAULT 0,
+  subofficeid INT NOT NULL DEFAULT 0,
+  fundid INT NOT NULL DEFAULT 0
 );
 
 CREATE VIEW pbo_obligationqueue_query AS
@@ -191,7 +192,7 @@ CREATE TABLE pbo_obligationvoucher (
   datetimeupdated DATETIME NOT NULL DEFAULT CURRENT_TIMESTAMP ON UPDATE CURRENT_TIMESTAMP
 );
 
--- A voucher's line against one OBR line (obrqueueid).
+-- A voucher's line against one OBR line (obrqueueid), and so against that line's OBR.
 CREATE TABLE pbo_obligationvoucherdetail (
   id INT AUTO_INCREMENT PRIMARY KEY,
   obrvoucherid INT NOT NULL,
@@ -214,11 +215,17 @@ CREATE TABLE pbo_obligationvoucherdetail (
   status VARCHAR(30) NOT NULL DEFAULT '',
   dvdate DATE NULL,
   logdate DATETIME NOT NULL DEFAULT CURRENT_TIMESTAMP,
-  datetimeupdated DATETIME NOT NULL DEFAULT CURRENT_TIMESTAMP ON UPDATE CURRENT_TIMESTAMP
+  datetimeupdated DATETIME NOT NULL DEFAULT CURRENT_TIMESTAMP ON UPDATE CURRENT_TIMESTAMP,
+  obligationid INT NULL                         -- the OBR of its OBR line when not given
 );
 
-CREATE TRIGGER pbo_obligationvoucherdetail_budgetyear BEFORE INSERT ON pbo_obligationvoucherdetail
-FOR EACH ROW SET NEW.budgetyear = IFNULL(NEW.budgetyear, (SELECT q.budgetyear FROM pbo_obligationqueue q WHERE q.id = NEW.obrqueueid));
+DELIMITER //
+CREATE TRIGGER pbo_obligationvoucherdetail_line BEFORE INSERT ON pbo_obligationvoucherdetail
+FOR EACH ROW BEGIN
+  SET NEW.budgetyear = IFNULL(NEW.budgetyear, (SELECT q.budgetyear FROM pbo_obligationqueue q WHERE q.id = NEW.obrqueueid));
+  SET NEW.obligationid = IFNULL(NEW.obligationid, (SELECT q.obligationid FROM pbo_obligationqueue q WHERE q.id = NEW.obrqueueid));
+END //
+DELIMITER ;
 
 -- An augmentation: funds moved from source lines to target (destination) lines. A line's
 -- detailid is the appropriation it takes from or adds to.
@@ -268,7 +275,9 @@ DELIMITER //
 
 -- The SAOB rows of the appropriations of one office (_scopeoffice), of the offices of one sector
 -- (_scopesector) or, with both NULL, of all offices, for a budget year, an account type and a date
--- range. Each account (type 1) or program (type 2) gives one row; type 1 adds a TOTAL row per
+-- range. Its obligations and disbursements are the OBR and voucher lines of the office and year
+-- that charge the account (type 1) or the program (type 2), as the report's drill-down windows
+-- select them. Each account or program gives one row; type 1 adds a TOTAL row per
 -- expense class, whose EXPENSE ACCT. is NULL. The columns from ORIGINAL APPROPRIATION on are the
 -- amounts:
 --   ACTUAL APPROPRIATION = original + augmentation to - augmentation from + supplemental - savings
@@ -295,14 +304,11 @@ BEGIN
              (SELECT IFNULL(SUM(q.amount), 0) FROM pbo_obligationqueue q
                WHERE q.officeid = a.officeid AND q.budgetyear = a.budgetyear
                  AND DATE(q.logdate) BETWEEN _datefrom AND _dateto
-                 AND IF(a.accounttypeid = 2, q.transidprogram = a.transidprogram AND q.registryid = a.registryid,
-                        q.acctid = a.acctid AND q.transidprogram IS NULL)) AS obligation,
+                 AND IF(a.accounttypeid = 2, q.transidprogram <=> a.transidprogram, q.acctid = a.acctid)) AS obligation,
              (SELECT IFNULL(SUM(d.dvamount), 0) FROM pbo_obligationvoucherdetail d
-               JOIN pbo_obligationqueue q ON q.id = d.obrqueueid
-               WHERE q.officeid = a.officeid AND q.budgetyear = a.budgetyear
+               WHERE d.officeid = a.officeid AND d.budgetyear = a.budgetyear
                  AND DATE(d.logdate) BETWEEN _datefrom AND _dateto
-                 AND IF(a.accounttypeid = 2, q.transidprogram = a.transidprogram AND q.registryid = a.registryid,
-                        q.acctid = a.acctid AND q.transidprogram IS NULL)) AS disbursement
+                 AND IF(a.accounttypeid = 2, d.transidprogram <=> a.transidprogram, d.acctid = a.acctid)) AS disbursement
       FROM pbo_appropriation a
       JOIN gl_offices o ON o.officeid = a.officeid
       LEFT JOIN gl_accounts ac ON ac.id = a.acctid

@@ -169,8 +169,8 @@ Public Class AugmentationView
 
     Private Sub ExitBtn_Click(sender As Object, e As EventArgs) Handles ExitBtn.Click
         ' ControlBox is False, so the title bar has no close box and this button is the way the
-        ' form is closed.
-        Dispose()
+        ' form is closed; closing it raises FormClosed, which the main window waits for.
+        Close()
     End Sub
 
 End Class

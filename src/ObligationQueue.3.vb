@@ -228,7 +228,9 @@ Partial Public Class ObligationQueue
         Else
 
             ' Columns are cleared too, because opening an existing voucher builds a different
-            ' column set.
+            ' column set. A pending edit is dropped first: Mono cannot leave a cell whose shown
+            ' amount has group separators, and the clearing then fails.
+            TransactVoucherDG.CancelEdit()
             TransactVoucherDG.Rows.Clear()
             TransactVoucherDG.Columns.Clear()
 
@@ -338,6 +340,8 @@ Partial Public Class ObligationQueue
             Dim colname As String = datagrid.Columns(e.ColumnIndex).Name
             Select Case colname
                 Case "voucherbtn"
+                    ' A pending edit is dropped first, as in AddBtn_Click.
+                    TransactVoucherDG.CancelEdit()
                     TransactVoucherDG.Rows.Clear()
                     TransactVoucherDG.Columns.Clear()
 
@@ -387,6 +391,8 @@ Partial Public Class ObligationQueue
 
                             obligation_ueue_list.Add(row("obrqueueid"))
                         Next
+                        ' Mono begins editing the first cell while Rows.Add is still filling it; this shows its value.
+                        TransactVoucherDG.RefreshEdit()
 
                         ' When an account has no matching obligation row, FirstOrDefault gives
                         ' Nothing. The exception is swallowed, and that row and the rows after it

@@ -225,7 +225,8 @@ Partial Public Class ObligationQueue
     End Sub
 
     Private Sub CloseBtn_Click(sender As Object, e As EventArgs) Handles CloseBtn.Click
-        Dispose()
+        ' Closed, not only disposed, so that the opener's FormClosed handler runs.
+        Close()
     End Sub
 
     '' CREATE DISBURSEMENT VOUCHER

@@ -67,6 +67,7 @@ Partial Public Class ObligationQueue
         Else
             loadform2.Dispose()
         End If
+        loadform.Dispose()
     End Sub
 
     Private Sub ReloadBtn_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ReloadBtn.Click

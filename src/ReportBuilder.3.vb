@@ -51,6 +51,9 @@ Partial Public Class ReportBuilder
             If accounttypeid = 2 Then
                 transid = grid.Rows(e.RowIndex).Cells("transidprogram").Value
             End If
+            ' The row filters and the detail windows' handlers read these values of the clicked row.
+            entries = New t With {.gy = year, .gz = New u(Nothing) With {.hd = acctid, .he = registryid, .hf = transid, .hg = filtervalue,
+                .hh = grid.Rows(e.RowIndex).Cells("approid").Value, .hi = accountcode, .hj = caption, .hk = Me}}
 
             ' Rows whose account code reads TOTAL open nothing, whichever column is clicked. A
             ' cell value of Nothing here throws and ends in the message box.
@@ -811,10 +814,10 @@ Partial Public Class ReportBuilder
                             Dim allotment = grid.Rows(e.RowIndex).Cells("ALLOTMENT").Value
                             ' The obligation is negated the same way, so it shows as a deduction.
                             Dim obligation = -grid.Rows(e.RowIndex).Cells("OBLIGATION").Value
-                            Dim allotbal = grid.Rows(e.RowIndex).Cells("ALLOTMENT BALANCE").Value
+                            Dim unobligated = grid.Rows(e.RowIndex).Cells("UNOBLIGATED BALANCE").Value
                             allotmentdict("ALLOTMENT") = allotment
                             allotmentdict("OBLIGATION") = obligation
-                            allotmentdict("ALLOTMENT BALANCE") = allotbal
+                            allotmentdict("UNOBLIGATED BALANCE") = unobligated
                         End If
 
                         For Each kvp In allotmentdict

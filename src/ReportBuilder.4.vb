@@ -91,7 +91,8 @@ Partial Public Class ReportBuilder
             {4, febottompanel}
         }
         For result = 1 To 4
-            Dim results = query.Where(Function(row) row("officeid") = (From dict In panelresultsdictionary
+            ' The expense class (registryid 1 PS, 2 MOOE, 3 CO, 4 FE) picks the grid.
+            Dim results = query.Where(Function(row) row("registryid") = (From dict In panelresultsdictionary
                                                                        Where dict.Value Is panelresultsdictionary(result)
                                                                        Select dict.Key).FirstOrDefault())
             Dim receivingpanel = panelresultsdictionary(result)
@@ -280,6 +281,7 @@ Partial Public Class ReportBuilder
             Sectors.SelectedIndex = -1
             Dim officeid = OfficeDG.Rows(index).Cells("officeid").Value
             sortedOfficeID = officeid
+            filtertype = "OFFICE"
             officedescription = OfficeDG.Rows(index).Cells("officedescription").Value
             acronym = OfficeDG.Rows(index).Cells("officeaccronym").Value
             headerlabel = $"OFFICE: {officedescription}"

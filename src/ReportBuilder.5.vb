@@ -9,9 +9,6 @@ Partial Public Class ReportBuilder
     ''' Nothing is created when Office is empty.
     ''' </summary>
     Public Sub ExportExcel()
-        ' EPPlus refuses to create a package until a license context is set, so this must run
-        ' before the ExcelPackage below.
-        OfficeOpenXml.ExcelPackage.LicenseContext = OfficeOpenXml.LicenseContext.Commercial
         ' With no acronym, the file name depends on whether the LGU setting contains "PROVINCIAL",
         ' in any letter case.
         Dim fileName As String = If(acronym = "", If(My.Settings.LGU.ToUpper.Contains("PROVINCIAL"), "PROVINCIAL CAPITOL OFFICES", "CITY GOVERNMENT OFFICES"), acronym)
@@ -54,7 +51,7 @@ Partial Public Class ReportBuilder
             ' A missing logo file throws here, before Save, so no workbook is written.
             Dim Imageasbyte As Byte() = File.ReadAllBytes(file2.FullName)
             Dim MS As New System.IO.MemoryStream(Imageasbyte)
-            Dim pic As OfficeOpenXml.Drawing.ExcelPicture = xlWorkSheet.Drawings.AddPicture(String.Format("{0}", My.Settings.LGU), MS)
+            Dim pic As OfficeOpenXml.Drawing.ExcelPicture = xlWorkSheet.Drawings.AddPicture(String.Format("{0}", My.Settings.LGU), Image.FromStream(MS))
             pic.SetPosition(0,            ' Row(since 0 based its row 1)
                               10,            ' RowOFfSet
                               2,            ' Column
@@ -134,7 +131,7 @@ Partial Public Class ReportBuilder
                 For hcolt As Integer = 0 To .Columns.Count - 1
                     If Not hidingcolumns.Contains(.Columns(hcolt).ColumnName) Then
                         Dim e = xlWorkSheet.Cells(headerinclude, vvstartcellnextcolumnindex)
-                        xlWorkSheet.Rows(headerinclude).Height = 25
+                        xlWorkSheet.Row(headerinclude).Height = 25
                         ' budgetyear is shown as YEAR. Every other header shows the raw column
                         ' name.
                         Dim headertext = If(.Columns(hcolt).ColumnName = "budgetyear", "YEAR", .Columns(hcolt).ColumnName)
@@ -163,7 +160,7 @@ Partial Public Class ReportBuilder
                     ' total.
                     If datagrid.Rows.Count > 0 Then
                         'REGISTRY'
-                        xlWorkSheet.Rows(bodyinclude).Height = 25
+                        xlWorkSheet.Row(bodyinclude).Height = 25
                         xlWorkSheet.Cells(bodyinclude, 1).Style.Font.Size = 14
                         xlWorkSheet.Cells(bodyinclude, 1).Style.Font.Bold = True
                         xlWorkSheet.Cells(bodyinclude, 1).Style.Fill.PatternType = ExcelFillStyle.Solid
@@ -227,7 +224,7 @@ Partial Public Class ReportBuilder
                                 'TOTAL EXPENSE ACCT.'
                                 If xlWorkSheet.Cells(bodyinclude, 3).Value = "TOTAL" Then
                                     For stlye As Integer = 1 To 15
-                                        xlWorkSheet.Rows(bodyinclude).Height = 20
+                                        xlWorkSheet.Row(bodyinclude).Height = 20
                                         xlWorkSheet.Cells(bodyinclude, stlye).Style.Font.Bold = True
                                         xlWorkSheet.Cells(bodyinclude, stlye).Style.Fill.PatternType = ExcelFillStyle.Solid
                                         xlWorkSheet.Cells(bodyinclude, stlye).Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.LightGray)
@@ -248,7 +245,7 @@ Partial Public Class ReportBuilder
                                         grandcolumn += 1
                                     End If
                                 Next
-                                xlWorkSheet.Rows(bodyinclude + 1).Height = 25
+                                xlWorkSheet.Row(bodyinclude + 1).Height = 25
                                 xlWorkSheet.Cells(bodyinclude + 1, 3).Value = "GRAND TOTAL"
                                 ' The dark fill runs to one column short of the sheet's last used
                                 ' column.
@@ -324,8 +321,12 @@ Partial Public Class ReportBuilder
         End Using
 
         ' Runs after the Using block has closed the file, and opens it with the default handler
-        ' for .xlsx.
-        Process.Start(New ProcessStartInfo(path) With {.UseShellExecute = True})
+        ' for .xlsx: the shell's on Windows, the desktop's opener (xdg-open) elsewhere.
+        If Environment.OSVersion.Platform = PlatformID.Win32NT Then
+            Process.Start(New ProcessStartInfo(path) With {.UseShellExecute = True})
+        Else
+            Process.Start(New ProcessStartInfo("xdg-open", $"""{path}""") With {.UseShellExecute = False})
+        End If
     End Sub
 
 End Class

@@ -11,6 +11,7 @@ Public Class Modals
     Private ReadOnly timer As New Timer With {.Interval = 25}
     Private ReadOnly handler As Action(Of Form)
     Public ReadOnly Said As New List(Of String)
+    Private failure As Exception
 
     Public Sub New(handler As Action(Of Form))
         Me.handler = handler
@@ -39,7 +40,13 @@ Public Class Modals
     End Sub
 
     Private Sub Handle(f As Form)
-        handler(f)
+        Try
+            handler(f)
+        Catch ex As Exception
+            ' A failing handler closes the window, so the test ends, and fails at Dispose.
+            failure = If(failure, ex)
+            f.Close()
+        End Try
         ' Mono runs this inside its wait for the next message, so a closing dialog's loop only sees
         ' that it may end when a real message comes: post an empty one.
         If Not f.IsDisposed Then PostNull(f)
@@ -53,5 +60,6 @@ Public Class Modals
 
     Public Sub Dispose() Implements IDisposable.Dispose
         timer.Dispose()
+        If failure IsNot Nothing Then Throw New Exception("A window's handler failed", failure)
     End Sub
 End Class

@@ -77,8 +77,8 @@ Public Class ObligationQueueTests
         Assert.Equal(6500.5D, CDec(voucher("totalamount")))
         Assert.Equal(New Date(year, 3, 15), voucher("dvdate"))
         Assert.Equal(2, voucher("obligationid"))
-        Dim details = TestDatabase.Query($"SELECT obrqueueid, dvamount, budgetyear FROM pbo_obligationvoucherdetail WHERE obrvoucherid = {voucher("id")} ORDER BY obrqueueid")
-        Assert.Equal({"4000.00", "2500.50"}, details.AsEnumerable.Select(Function(r) r("dvamount").ToString))
+        Dim details = TestDatabase.Query($"SELECT obrqueueid, accountdetails, dvamount, budgetyear FROM pbo_obligationvoucherdetail WHERE obrvoucherid = {voucher("id")} ORDER BY obrqueueid")
+        Assert.Equal({"Office Supplies Expenses 4000.00", "Traveling Expenses - Local 2500.50"}, details.AsEnumerable.Select(Function(r) $"{r("accountdetails")} {r("dvamount")}"))
         Assert.Equal(year, details.Rows(0)("budgetyear"))
         Assert.Equal({"9000.00", "2500.50"}, TestDatabase.Query("SELECT dvamount FROM pbo_obligationqueue WHERE obligationid = 2 ORDER BY id").AsEnumerable.Select(Function(r) r("dvamount").ToString))
         Dim obr = TestDatabase.Query("SELECT auditedamount, dvnumber, dvdate FROM pbo_obligation WHERE id = 2").Rows(0)
@@ -93,6 +93,10 @@ Public Class ObligationQueueTests
     <Fact>
     Public Sub OpenAVoucherAndUpdateItToZeroCancelsIt()
         Using boxes = Modals.Reply(DialogResult.Yes), q = Open(2)
+            ' Opening a voucher, then starting a new one, then opening it again.
+            ClickCell(q.VoucherDG, 0, "voucherbtn")
+            Click(q.AddBtn)
+            Assert.Equal(2, RowsOf(q.TransactVoucherDG).Count)
             ClickCell(q.VoucherDG, 0, "voucherbtn")
             Assert.Equal("You are now in Edit Mode.", q.StatusLabel.Text)
             Assert.Equal("DV-001", q.DVNumber.Text)
@@ -106,7 +110,7 @@ Public Class ObligationQueueTests
             Assert.Equal("0.00", q.TotalDVAmt.Text)
         End Using
         Assert.Equal("CANCELLED", TestDatabase.Query("SELECT status FROM pbo_obligationvoucher WHERE id = 1").Rows(0)(0))
-        Assert.Equal("0.00", TestDatabase.Query("SELECT dvamount FROM pbo_obligationvoucherdetail WHERE id = 1").Rows(0)(0).ToString)
+        Assert.Equal("Office Supplies Expenses 0.00", TestDatabase.Query("SELECT CONCAT(accountdetails, ' ', dvamount) FROM pbo_obligationvoucherdetail WHERE id = 1").Rows(0)(0))
         Assert.Equal("0.00", TestDatabase.Query("SELECT dvamount FROM pbo_obligationqueue WHERE id = 2").Rows(0)(0).ToString)
         Assert.Equal("CANCELLED", InitializeTables.pbo_obligationvoucher.Select("id = 1")(0)("status"))
     End Sub
@@ -126,6 +130,7 @@ Public Class ObligationQueueTests
 
             Click(q.forCancellationBtn)
             Assert.Equal("Continue to change status 'For Cancellation'?", boxes.Said.Last)
+            Assert.Empty(Application.OpenForms.OfType(Of Opaque))
             Assert.Equal("FOR CANCELLATION", q.StatusText.Text)
             Assert.Equal("FOR CANCELLATION", TestDatabase.Query("SELECT status FROM pbo_obligation WHERE id = 2").Rows(0)(0))
             Assert.Equal(0, CInt(TestDatabase.Query("SELECT COUNT(*) FROM pbo_obligationqueue WHERE obligationid = 2 AND status <> 'FOR CANCELLATION'").Rows(0)(0)))

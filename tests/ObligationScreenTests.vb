@@ -96,6 +96,7 @@ Public Class ObligationScreenTests
             ClickCell(grid, RowOf(grid, "0001").Index, "openbtn")
             Assert.Equal({"0001|JUAN DELA CRUZ|PROVINCIAL GOVERNOR'S OFFICE|1011|5001|12,000.00"}, opened)
             Assert.Equal("RETURNED", RowOf(grid, "0001").Cells("status").Value)
+            Assert.Empty(Application.OpenForms.OfType(Of Opaque))
 
             ' Opening another OBR and closing it changes nothing on its row.
             work = Nothing
@@ -141,7 +142,7 @@ Public Class ObligationScreenTests
         Assert.Equal("1,2", voucher("obrmultivoucherid"))
         Assert.Equal(13500.25D, CDec(voucher("totalamount")))
         ' Only the lines given a disbursement get a voucher line; queue and OBR amounts add up.
-        Assert.Equal({"1:12000.00", "2:1500.25"}, TestDatabase.Query($"SELECT obrqueueid, dvamount FROM pbo_obligationvoucherdetail WHERE obrvoucherid = {voucher("id")} ORDER BY obrqueueid").AsEnumerable.Select(Function(r) $"{r(0)}:{r(1)}"))
+        Assert.Equal({"1:Traveling Expenses - Local:12000.00", "2:Office Supplies Expenses:1500.25"}, TestDatabase.Query($"SELECT obrqueueid, accountdetails, dvamount FROM pbo_obligationvoucherdetail WHERE obrvoucherid = {voucher("id")} ORDER BY obrqueueid").AsEnumerable.Select(Function(r) $"{r(0)}:{r(1)}:{r(2)}"))
         Assert.Equal({"12000.00", "6500.25", "0.00"}, TestDatabase.Query("SELECT dvamount FROM pbo_obligationqueue WHERE id IN (1, 2, 3) ORDER BY id").AsEnumerable.Select(Function(r) r(0).ToString))
         Assert.Equal({"12000.00", "6500.25"}, TestDatabase.Query("SELECT auditedamount FROM pbo_obligation WHERE id IN (1, 2) ORDER BY id").AsEnumerable.Select(Function(r) r(0).ToString))
     End Sub
