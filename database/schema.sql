@@ -155,9 +155,7 @@ CREATE TABLE pbo_obligationqueue (
   obrnumber VARCHAR(50) NOT NULL,
   transidproject INT NOT NULL DEFAULT 0,
   fundsourceid INT NOT NULL DEFAULT 0,
-  orgid INT NOT NULL DEFAULT 0,
-  subofficeid INT NOT NULL DEFAULT 0,
-  fundid INT NOT NULL DEFAULT 0
+  orgid INT NOT NULL DEFAULT 0
 );
 
 CREATE VIEW pbo_obligationqueue_query AS

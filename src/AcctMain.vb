@@ -159,7 +159,7 @@ Public Class AcctMain
     End Sub
 
     Private Sub MultiVoucherBtn_Click(sender As Object, e As EventArgs) Handles MultiVoucherBtn.Click
-        With New MultiVoucherView
+        With New CreateMultiVouchers
             Dim oOpaque As New Opaque
             oOpaque.Size = Me.Size
             AddHandler .FormClosed, Sub() 'Closed Event

@@ -223,6 +223,10 @@ Partial Public Class CreateMultiVouchers
         End If
     End Sub
 
+    Private Sub CloseBtn_Click(sender As Object, e As EventArgs) Handles CloseBtn.Click
+        Close()
+    End Sub
+
     ''' <summary>
     ''' Prints the per-obligation totals used by the save to the console without writing anything.
     ''' </summary>

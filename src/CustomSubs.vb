@@ -1,3 +1,5 @@
+Imports System.Reflection
+
 ''' <summary>
 ''' Grid, combo box and prompt helpers that the screens share. Columns are named by their Name,
 ''' not their header text; a name that the grid lacks is passed over.
@@ -32,7 +34,22 @@ Public Module CustomSubs
     End Sub
 
     Public Sub Add_GridCheckBox(grid As DataGridView, header As String, name As String, index As Integer, width As Integer)
+        If grid.Columns.Contains(name) Then Return
         Place(grid, New DataGridViewCheckBoxColumn With {.Name = name, .HeaderText = header}, index, width)
+        ' A click on a check box makes its cell edited and raises CurrentCellDirtyStateChanged under
+        ' Windows, where the screens commit their ticks; Mono 6.8 does neither, so it is done here.
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then
+            AddHandler grid.CellContentClick, Sub(s, e)
+                                                  If e.ColumnIndex >= 0 AndAlso grid.Columns(e.ColumnIndex).Name = name Then CheckBoxClicked(grid)
+                                              End Sub
+        End If
+    End Sub
+
+    Private Sub CheckBoxClicked(grid As DataGridView)
+        Dim dirty = GetType(DataGridView).GetField("isCurrentCellDirty", BindingFlags.NonPublic Or BindingFlags.Instance)
+        dirty.SetValue(grid, True)
+        GetType(DataGridView).GetMethod("OnCurrentCellDirtyStateChanged", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, {EventArgs.Empty})
+        dirty.SetValue(grid, False)
     End Sub
 
     ''' <summary>Appends the columns, read-only when isReadOnly is True.</summary>
@@ -122,9 +139,10 @@ Public Module CustomSubs
         AddHandler grid.ColumnAdded, Sub(s, e) e.Column.SortMode = DataGridViewColumnSortMode.NotSortable
     End Sub
 
-    ''' <summary>A RowPostPaint handler that writes each row's number in its row header.</summary>
+    ''' <summary>A RowPostPaint handler that writes each row's number in its row header, if shown.</summary>
     Public Sub Datagrid_RowNumber(sender As Object, e As DataGridViewRowPostPaintEventArgs)
         Dim grid = DirectCast(sender, DataGridView)
+        If Not grid.RowHeadersVisible Then Return
         Dim header As New Rectangle(e.RowBounds.Left, e.RowBounds.Top, grid.RowHeadersWidth, e.RowBounds.Height)
         TextRenderer.DrawText(e.Graphics, (e.RowIndex + 1).ToString(), grid.RowHeadersDefaultCellStyle.Font, header,
                               grid.RowHeadersDefaultCellStyle.ForeColor, TextFormatFlags.VerticalCenter Or TextFormatFlags.Right)

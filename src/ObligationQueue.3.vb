@@ -194,11 +194,12 @@ Partial Public Class ObligationQueue
         ''OBLIGATION MODULE
         AddHandler AddBtn.Click, AddressOf AddBtn_Click
         AddHandler RefreshBtn.Click, AddressOf RefreshBtn_Click
-        ' The date is shown as month and day only, for example 03-15. Text that CDate can't parse
-        ' raises an exception here.
+        ' The date is shown as month and day only, for example 03-15. Text that is not a date is
+        ' left as typed, for DVDate_TextChanged to mark.
         AddHandler DVDate.LostFocus,
             Sub()
-                DVDate.Text = CDate(DVDate.Text).ToString("MM-dd")
+                Dim typed As Date
+                If Date.TryParse(DVDate.Text, typed) Then DVDate.Text = typed.ToString("MM-dd")
             End Sub
 
         ' The label is placed under the total column by adding the widths of the four columns

@@ -96,9 +96,9 @@ Partial Public Class ObligationQueue
             Next
 
             For Each obligationDatagridRow As DataGridViewRow In ObligationDG.Rows
-                ' For each queue row, the amount is recomputed from the cached detail rows of this
-                ' voucher only. If no detail row matches, that queue row keeps its old dvamount.
-                Dim getdvdata As EnumerableRowCollection(Of DataRow) = From getdata In pbo_obligationvoucherdetail Where getdata.Field(Of Integer)("obrvoucherid") = voucherid AndAlso getdata.Field(Of Integer)("obrqueueid") = Convert.ToInt32(obligationDatagridRow.Cells("id").Value)
+                ' For each queue row, the amount is recomputed from the cached detail rows of every
+                ' voucher on it. If no detail row matches, that queue row keeps its old dvamount.
+                Dim getdvdata As EnumerableRowCollection(Of DataRow) = From getdata In pbo_obligationvoucherdetail Where getdata.Field(Of Integer)("obrqueueid") = Convert.ToInt32(obligationDatagridRow.Cells("id").Value)
                 If getdvdata.Any Then
                     Dim amountTotal As String = Replace(Datatable_SummarizeTotal(getdvdata.CopyToDataTable, "dvamount"), ",", "")
                     Dim obligationQueueUpdate = New Dictionary(Of String, Object) From {

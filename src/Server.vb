@@ -66,12 +66,13 @@ Public Class Server
         Hostname.Focus()
     End Sub
 
+    ' Closed, not only disposed, so that the login's FormClosed handler lifts its overlay.
     Private Sub ExitButton_Click(sender As Object, e As EventArgs)
-        Me.Dispose()
+        Me.Close()
     End Sub
 
     Private Sub CancelBtn_Click(sender As Object, e As EventArgs)
-        Me.Dispose()
+        Me.Close()
     End Sub
 
     Private Sub Server_Load(sender As Object, e As EventArgs) Handles MyBase.Load

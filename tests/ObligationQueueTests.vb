@@ -53,7 +53,9 @@ Public Class ObligationQueueTests
             Assert.NotEqual("", grid.Rows(supplies).Cells("accountdetails").ErrorText)
             q.DVNumber.Text = "DV-002"
             q.DVDate.Text = "0230"
+            LeaveFocus(q.DVDate)
             Assert.Equal("ERROR!", q.DVDateLabel.Text)
+            Assert.Equal("02-30", q.DVDate.Text)
             Click(q.SaveBtn)
             q.DVDate.Text = "0315"
             Assert.Equal("DV DATE", q.DVDateLabel.Text)
@@ -92,6 +94,11 @@ Public Class ObligationQueueTests
 
     <Fact>
     Public Sub OpenAVoucherAndUpdateItToZeroCancelsIt()
+        ' A second voucher on the same line, which the cancellation leaves standing.
+        TestDatabase.Exec("INSERT INTO pbo_obligationvoucher (id, obligationid, budgetyear, dvdate, dvnumber, totalamount, status) VALUES (3, 2, YEAR(NOW()), NOW(), 'DV-003', 1000, 'CLASSIFIED')")
+        TestDatabase.Exec("INSERT INTO pbo_obligationvoucherdetail (obrvoucherid, obrqueueid, acctid, officeid, registryid, accountdetails, dvamount) VALUES (3, 2, 3, 101, 2, 'Office Supplies Expenses', 1000)")
+        TestDatabase.Exec("UPDATE pbo_obligationqueue SET dvamount = 6000 WHERE id = 2")
+        InitializeTables.Main()
         Using boxes = Modals.Reply(DialogResult.Yes), q = Open(2)
             ' Opening a voucher, then starting a new one, then opening it again.
             ClickCell(q.VoucherDG, 0, "voucherbtn")
@@ -107,11 +114,11 @@ Public Class ObligationQueueTests
             TypeAndEnter(grid, 0, "dvamount", "0")
             Click(q.UpdateBtn)
             Assert.Equal({"Sorry, but the disbursement amount is greater than the obligation amount.", "Save changes to the Disbursement Voucher amount?"}, boxes.Said)
-            Assert.Equal("0.00", q.TotalDVAmt.Text)
+            Assert.Equal("1,000.00", q.TotalDVAmt.Text)
         End Using
         Assert.Equal("CANCELLED", TestDatabase.Query("SELECT status FROM pbo_obligationvoucher WHERE id = 1").Rows(0)(0))
         Assert.Equal("Office Supplies Expenses 0.00", TestDatabase.Query("SELECT CONCAT(accountdetails, ' ', dvamount) FROM pbo_obligationvoucherdetail WHERE id = 1").Rows(0)(0))
-        Assert.Equal("0.00", TestDatabase.Query("SELECT dvamount FROM pbo_obligationqueue WHERE id = 2").Rows(0)(0).ToString)
+        Assert.Equal("1000.00", TestDatabase.Query("SELECT dvamount FROM pbo_obligationqueue WHERE id = 2").Rows(0)(0).ToString)
         Assert.Equal("CANCELLED", InitializeTables.pbo_obligationvoucher.Select("id = 1")(0)("status"))
     End Sub
 

@@ -56,7 +56,7 @@ Public Class ObligationScreenTests
             Assert.Equal("OBR 0001, OBR 0002", screen.OBRLists.Text)
             Assert.Equal({1, 2}, Obligation.obrID.Keys.OrderBy(Function(k) k))
 
-            Tick(grid, RowOf(grid, "0001").Index, "chkbtn", False)
+            Tick(grid, RowOf(grid, "0001").Index, "chkbtn")
             Assert.Equal({"OBR 0002"}, tags())
             Assert.Equal("OBR 0002", screen.OBRLists.Text)
             Assert.Equal({2}, Obligation.obrID.Keys)
@@ -127,7 +127,7 @@ Public Class ObligationScreenTests
                                      TypeAndEnter(grid, 1, "disbursement", "1500.25")
                                      seen.Add($"{m.TotalVoucherAmount.Text}|{RowsOf(grid).Last.Cells("balance").Value}")
                                      Click(m.SaveBtn)
-                                     m.Close()
+                                     Click(m.CloseBtn)
                                  End Sub), window = h.Item1
             Dim screen = h.Item2
             Tick(screen.ObligationDG, RowOf(screen.ObligationDG, "0001").Index, "chkbtn")

@@ -85,7 +85,7 @@ Public Class ReportBuilderTests
             Key(report.ReportYr, Keys.Enter)
             Assert.Equal(2031, report.DateTimePicker1.Value.Year)
             Assert.Equal(year, report.DateTimePicker2.Value.Year)
-            GetType(Control).GetMethod("OnLostFocus", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(report.ReportYr, {EventArgs.Empty})
+            LeaveFocus(report.ReportYr)
             Assert.Equal(2031, report.DateTimePicker2.Value.Year)
             report.ReportYr.Text = ""
 

@@ -14,13 +14,12 @@ Module Ui
         Raise(target, If(leave, "OnMouseLeave", "OnMouseEnter"), EventArgs.Empty)
     End Sub
 
-    Public Sub Key(target As Control, code As Keys)
-        Raise(target, "OnKeyDown", New KeyEventArgs(code))
+    Public Sub LeaveFocus(target As Control)
+        Raise(target, "OnLostFocus", EventArgs.Empty)
     End Sub
 
-    ''' <summary>Marks the current cell edited, as a keystroke or click in it does under Windows (Mono never does).</summary>
-    Private Sub MarkDirty(grid As DataGridView)
-        GetType(DataGridView).GetField("isCurrentCellDirty", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(grid, True)
+    Public Sub Key(target As Control, code As Keys)
+        Raise(target, "OnKeyDown", New KeyEventArgs(code))
     End Sub
 
     ''' <summary>Types the text into the grid's cell and presses Enter, as in an amount cell.</summary>
@@ -29,20 +28,16 @@ Module Ui
         ' A grid that edits on enter is already editing the cell.
         If Not grid.IsCurrentCellInEditMode Then Assert.True(grid.BeginEdit(True), $"{column} is not editable")
         grid.EditingControl.Text = text
-        MarkDirty(grid)
+        ' A keystroke marks the cell edited under Windows; Mono never does.
+        GetType(DataGridView).GetField("isCurrentCellDirty", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(grid, True)
         Raise(grid.EditingControl, "OnPreviewKeyDown", New PreviewKeyDownEventArgs(Keys.Enter))
     End Sub
 
-    ''' <summary>
-    ''' Ticks or clears a check box cell as a click on it does under Windows: the cell becomes dirty
-    ''' and the grid says so (Mono 6.8 only toggles the editing value and raises nothing).
-    ''' </summary>
-    Public Sub Tick(grid As DataGridView, row As Integer, column As String, Optional value As Boolean = True)
+    ''' <summary>Clicks a check box cell, which ticks or clears it.</summary>
+    Public Sub Tick(grid As DataGridView, row As Integer, column As String)
         grid.CurrentCell = grid.Rows(row).Cells(column)
-        grid.BeginEdit(True)
-        DirectCast(grid.CurrentCell, IDataGridViewEditingCell).EditingCellFormattedValue = value
-        MarkDirty(grid)
-        GetType(DataGridView).GetMethod("OnCurrentCellDirtyStateChanged", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, {EventArgs.Empty})
+        GetType(DataGridView).GetMethod("OnCellContentClick", BindingFlags.NonPublic Or BindingFlags.Instance).
+            Invoke(grid, {New DataGridViewCellEventArgs(grid.Columns(column).Index, row)})
     End Sub
 
     ''' <summary>Clicks a grid cell (a button cell opens what it opens).</summary>
