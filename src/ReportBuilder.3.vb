@@ -492,6 +492,8 @@ Partial Public Class ReportBuilder
                         "dvamount", "amount"
                         }
                                 AddHandler disgrid.CellFormatting, CustomAddHandlers.Datagrid_TwoDecimalFormat(disgrid, disamountCols, ThousandSeparator:=False, PadDecimalPlaces:=True)
+                                Add_GridText(disgrid, "PAYEE", "payee", 1, 200, DataGridViewContentAlignment.MiddleLeft)
+                                Add_GridText(disgrid, "OBR NUMBER", "obrnumber", 2, 100, DataGridViewContentAlignment.MiddleLeft)
                                 AddHandler reportform.Load, AddressOf FormLoad2
                                 Select Case filtertype
                                     Case "OFFICE", "ALL"

@@ -5,6 +5,7 @@ Public Class ReportBuilderTests
     Public Sub New()
         TestDatabase.LoadSample()
         GlobalVariables.users_OfficeID = 103
+        Accounting_Finance_Management.My.MySettings.Default.LGU = "Jalleren City Government"
     End Sub
 
     Private Shared Function Open() As ReportBuilder
@@ -120,17 +121,22 @@ Public Class ReportBuilderTests
         Return String.Join(" / ", RowsOf(grid).Select(Function(r) String.Join(",", shown.Select(Function(c) r.Cells(c).FormattedValue))))
     End Function
 
+    ''' <summary>Keeps each detail window's contents and closes it; answers the others with OK.</summary>
+    Private Shared Function Recording(windows As List(Of String)) As Modals
+        Return New Modals(Sub(f)
+                              If f.GetType() Is GetType(Form) Then
+                                  windows.Add(Contents(f))
+                                  f.Close()
+                              Else
+                                  f.DialogResult = DialogResult.OK
+                              End If
+                          End Sub)
+    End Function
+
     <Fact>
     Public Sub EachAmountOpensItsBreakdownAndClosingBringsTheReportBack()
         Dim windows As New List(Of String)
-        Using boxes = New Modals(Sub(f)
-                                     If f.GetType() Is GetType(Form) Then
-                                         windows.Add(Contents(f))
-                                         f.Close()
-                                     Else
-                                         f.DialogResult = DialogResult.OK
-                                     End If
-                                 End Sub), report = Open()
+        Using boxes = Recording(windows), report = Open()
             PickOffice(report, "gover")
             Dim mooe = Find(Of DataGridView)(report, "mooedg")
             Dim ps = Find(Of DataGridView)(report, "psdg")
@@ -160,6 +166,21 @@ Public Class ReportBuilderTests
         Assert.Contains("Office Supplies Expenses", windows(7))
         Assert.StartsWith("PGO,Realignment for more travel,5-02-03-010,Office Supplies Expenses,10000.00,APPROVED", windows(8))
         Assert.StartsWith(",,20000.00,APPROVED", windows(9))
+    End Sub
+
+    <Fact>
+    Public Sub AProjectsDisbursementOpensItsVoucherLinesWithTheirOBRs()
+        Exec("INSERT INTO pbo_obligationvoucherdetail (obrvoucherid, obrqueueid, acctid, officeid, registryid, accounttypeid, transidprogram, accountdetails, dvamount, status) " &
+             "VALUES (1, 5, 2, 101, 2, 2, 7, 'Traveling Expenses - Local', 3000, 'CLASSIFIED')")
+        InitializeTables.Main()
+        Dim windows As New List(Of String)
+        Using boxes = Recording(windows), report = Open()
+            PickOffice(report, "gover")
+            report.AcctType.SelectedIndex = report.AcctType.FindStringExact("PROGRAMS, PROJECTS AND ACTIVITIES")
+            ClickCell(Find(Of DataGridView)(report, "mooedg"), 0, "DISBURSEMENT")
+            Assert.Equal(windows.Count, boxes.Said.Count)
+        End Using
+        Assert.StartsWith("PROVINCIAL GOVERNOR'S OFFICE,CARAVAN CATERING,0006,", Assert.Single(windows))
     End Sub
 
     <Fact>
