@@ -282,9 +282,13 @@ Partial Public Class ReportBuilder
                                              ' The office list stays open when focus moves into
                                              ' it. Otherwise it would hide before a double-click
                                              ' on a row could reach OfficeDG_CellDoubleClick.
-                                             If Not OfficeDG.Focused Then
-                                                 OfficeDG.Visible = False
-                                             End If
+                                             ' Checked once focus has moved: Mono raises LostFocus
+                                             ' before the list has it.
+                                             BeginInvoke(Sub()
+                                                             If Not OfficeDG.Focused Then
+                                                                 OfficeDG.Visible = False
+                                                             End If
+                                                         End Sub)
                                          End Sub
         '----------------------------------------------------------------------------------------------------------------
         AddHandler OfficeDG.CellDoubleClick, AddressOf OfficeDG_CellDoubleClick

@@ -57,6 +57,10 @@ Public Class ReportBuilderTests
 
             ' The list's double-click picks an office too; another account type reruns it.
             report.FilterText.Text = "health"
+            report.FilterText.Focus()
+            report.OfficeDG.Focus()
+            Pump()
+            Assert.True(report.OfficeDG.Visible)
             Dim cell = New DataGridViewCellEventArgs(0, 0)
             GetType(DataGridView).GetMethod("OnCellDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(report.OfficeDG, {cell})
             Assert.False(report.OfficeDG.Visible)
