@@ -21,12 +21,12 @@ Public Class Login
         End If
     End Sub
 
-    Private Sub Cancel_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Cancel_Click(sender As System.Object, e As System.EventArgs) Handles Cancel.Click
         AcctMain.Dispose()
         Application.Exit()
     End Sub
 
-    Private Sub ExitBtn_Click(sender As Object, e As EventArgs)
+    Private Sub ExitBtn_Click(sender As Object, e As EventArgs) Handles ExitBtn.Click
         End
     End Sub
 
@@ -61,12 +61,10 @@ Public Class Login
                 .Save()
             End With
         End If
-        AddHandler ServerBtn.Click, AddressOf ServerBtn_Click
-        AddHandler ExitBtn.Click, AddressOf ExitBtn_Click
-        AddHandler Cancel.Click, AddressOf Cancel_Click
     End Sub
 
-    Private Sub ServerBtn_Click(sender As Object, e As EventArgs)
+    ' The buttons are wired by Handles, not in Login_Load: Mono raises Load at each ShowDialog.
+    Private Sub ServerBtn_Click(sender As Object, e As EventArgs) Handles ServerBtn.Click
         Dim opac As New Opaque
         opac.Size = AcctMain.Size
         Dim server As New Server

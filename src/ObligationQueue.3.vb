@@ -392,8 +392,9 @@ Partial Public Class ObligationQueue
 
                             obligation_ueue_list.Add(row("obrqueueid"))
                         Next
-                        ' Mono begins editing the first cell while Rows.Add is still filling it; this shows its value.
-                        TransactVoucherDG.RefreshEdit()
+                        ' Mono begins editing the first cell while Rows.Add is still filling it; this ends that
+                        ' edit, so no cell is left in edit showing an amount with group separators.
+                        TransactVoucherDG.CancelEdit()
 
                         ' When an account has no matching obligation row, FirstOrDefault gives
                         ' Nothing. The exception is swallowed, and that row and the rows after it

@@ -132,6 +132,9 @@ Partial Public Class ObligationQueue
             ' first to keep a single subscription.
             RemoveHandler txt.PreviewKeyDown, AddressOf VoucherPreviewKeyDown
             AddHandler txt.PreviewKeyDown, AddressOf VoucherPreviewKeyDown
+            ' Mono parses an amount without group separators only, and can't leave a cell whose
+            ' edit shows "12,000.00": the edit shows it as 12000.00.
+            If IsNumeric(TransactVoucherDG.CurrentCell.Value) Then txt.Text = txt.Text.Replace(",", "")
         End If
     End Sub
 

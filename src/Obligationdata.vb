@@ -129,11 +129,9 @@ Public Class Obligationdata
     Private Sub Disbursement_KeyDown(ByVal sender As Object, e As PreviewKeyDownEventArgs)
 
         If e.KeyCode = Keys.Enter Then
-            ' Commit the pending edit first so the total includes the value just typed.
-            If DisbursementDG.IsCurrentCellDirty Then
-                DisbursementDG.CommitEdit(DataGridViewDataErrorContexts.Commit)
-
-            End If
+            ' Commit the pending edit first so the total includes the value just typed. Not only
+            ' when the cell is dirty: Mono never marks a typed cell so.
+            DisbursementDG.CommitEdit(DataGridViewDataErrorContexts.Commit)
 
             ' The running total is recalculated only when Enter is pressed in an edit cell.
             TotalDVAmt.Text = Datagrid_SummarizeTotal(DisbursementDG, "disbursementamt")

@@ -323,6 +323,7 @@ Partial Public Class ReportBuilder
         End If
         CustomSubs.ClearFields(PanelDateCovered, 0)
         filtertype = "SECTORS"
+        acronym = ""
         FilterText.Clear()
         headerlabel = $"SECTORS: {Sectors.Text}"
         Dim mysql As New MySQLCore
@@ -365,6 +366,7 @@ Partial Public Class ReportBuilder
 
     Private Sub AllBtn_Click(sender As Object, e As EventArgs) Handles AllBtn.Click
         filtertype = "ALL"
+        acronym = ""
         Dim mysql As New MySQLCore
         Sectors.SelectedIndex = -1
         FilterText.Clear()

@@ -14,6 +14,8 @@ Partial Public Class ReportBuilder
         Dim fileName As String = If(acronym = "", If(My.Settings.LGU.ToUpper.Contains("PROVINCIAL"), "PROVINCIAL CAPITOL OFFICES", "CITY GOVERNMENT OFFICES"), acronym)
         If Office.Text = "" Then Exit Sub
         Dim dirPath = Environment.GetFolderPath(Environment.SpecialFolder.Desktop)
+        ' A new account under Linux may have no Desktop folder yet.
+        IO.Directory.CreateDirectory(dirPath)
         ' Dots replace colons, which Windows forbids in file names. Seconds are included, so
         ' exports made in the same minute get different names.
         Dim filePath = String.Format("{0} {1:MM.dd.yyyy h.mm.ss}.xlsx", fileName, DateAndTime.Now)

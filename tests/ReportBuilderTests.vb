@@ -191,7 +191,7 @@ Public Class ReportBuilderTests
     Public Sub ExportWritesTheShownReportToAWorkbook()
         Dim desktop = Environment.GetFolderPath(Environment.SpecialFolder.Desktop)
         IO.Directory.CreateDirectory(desktop)
-        For Each old In IO.Directory.GetFiles(desktop, "PGO *.xlsx")
+        For Each old In IO.Directory.GetFiles(desktop, "PGO *.xlsx").Concat(IO.Directory.GetFiles(desktop, "PROVINCIAL CAPITOL OFFICES *.xlsx"))
             IO.File.Delete(old)
         Next
         Accounting_Finance_Management.My.MySettings.Default.Logo = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "icons", "templogo.png")
@@ -199,7 +199,7 @@ Public Class ReportBuilderTests
         ' The desktop's opener, as a script that writes down what it was handed.
         Dim bin = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "afm-opener")).FullName
         Dim handed = IO.Path.Combine(bin, "handed")
-        IO.File.WriteAllText(IO.Path.Combine(bin, "xdg-open"), $"#!/bin/sh{vbLf}echo ""$1"" > '{handed}'{vbLf}")
+        IO.File.WriteAllText(IO.Path.Combine(bin, "xdg-open"), $"#!/bin/sh{vbLf}echo ""$1"" >> '{handed}'{vbLf}")
         Process.Start("chmod", $"+x ""{IO.Path.Combine(bin, "xdg-open")}""").WaitForExit()
         IO.File.Delete(handed)
         Dim path = Environment.GetEnvironmentVariable("PATH")
@@ -208,17 +208,21 @@ Public Class ReportBuilderTests
             Using boxes = Modals.Reply(DialogResult.OK), report = Open()
                 PickOffice(report, "gover")
                 Click(report.ExportBtn)
+                ' All offices are named after the LGU, not the office picked before.
+                Click(report.AllBtn)
+                Click(report.ExportBtn)
                 Assert.Empty(boxes.Said)
             End Using
         Finally
             Environment.SetEnvironmentVariable("PATH", path)
         End Try
         Dim file = IO.Directory.GetFiles(desktop, "PGO *.xlsx").Single()
+        Dim all = IO.Directory.GetFiles(desktop, "PROVINCIAL CAPITOL OFFICES *.xlsx").Single()
         Dim until = Date.Now.AddSeconds(5)
-        While Not IO.File.Exists(handed) AndAlso Date.Now < until
+        While Not (IO.File.Exists(handed) AndAlso IO.File.ReadAllLines(handed).Length = 2) AndAlso Date.Now < until
             Threading.Thread.Sleep(50)
         End While
-        Assert.Equal(file, IO.File.ReadAllText(handed).Trim())
+        Assert.Equal({file, all}, IO.File.ReadAllLines(handed).OrderBy(Function(l) l))
         Using pkg As New ExcelPackage(New IO.FileInfo(file))
             Dim sheet = pkg.Workbook.Worksheets(1)
             Assert.Equal("Republic of the Philippines", sheet.Cells(1, 1).Value)

@@ -93,10 +93,13 @@ Public Class StartTests
     Public Sub LogoutSignsInAnotherUserAndAChiefGetsAnEmptyContainer()
         Dim main = Started(Typed("clerk", "clerk123"))
         Dim during As Integer = -1
-        Using SignIn(Sub(login) during = users_ID, Typed("chief", "chief123"))
+        Dim boxes = SignIn(Sub(login) during = users_ID, Sub(login) Click(login.ServerBtn), Typed("chief", "chief123"))
+        Using boxes
             Click(main.LogoutBtn)
         End Using
         Assert.Equal(0, during)
+        ' The login shown again still opens the settings window once.
+        Assert.Single(boxes.Said, "Setup")
         Assert.Equal(3, users_AccessLevel)
         Assert.Equal("Ben C. Reyes", users_Fullname)
         Assert.Empty(main.ContainerPanel.Controls)

@@ -28,8 +28,6 @@ Module Ui
         ' A grid that edits on enter is already editing the cell.
         If Not grid.IsCurrentCellInEditMode Then Assert.True(grid.BeginEdit(True), $"{column} is not editable")
         grid.EditingControl.Text = text
-        ' A keystroke marks the cell edited under Windows; Mono never does.
-        GetType(DataGridView).GetField("isCurrentCellDirty", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(grid, True)
         Raise(grid.EditingControl, "OnPreviewKeyDown", New PreviewKeyDownEventArgs(Keys.Enter))
     End Sub
 
