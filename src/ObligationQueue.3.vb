@@ -229,9 +229,7 @@ Partial Public Class ObligationQueue
         Else
 
             ' Columns are cleared too, because opening an existing voucher builds a different
-            ' column set. A pending edit is dropped first: Mono cannot leave a cell whose shown
-            ' amount has group separators, and the clearing then fails.
-            TransactVoucherDG.CancelEdit()
+            ' column set.
             TransactVoucherDG.Rows.Clear()
             TransactVoucherDG.Columns.Clear()
 
@@ -341,8 +339,6 @@ Partial Public Class ObligationQueue
             Dim colname As String = datagrid.Columns(e.ColumnIndex).Name
             Select Case colname
                 Case "voucherbtn"
-                    ' A pending edit is dropped first, as in AddBtn_Click.
-                    TransactVoucherDG.CancelEdit()
                     TransactVoucherDG.Rows.Clear()
                     TransactVoucherDG.Columns.Clear()
 
