@@ -112,31 +112,34 @@ Partial Public Class ObligationQueue
             {"budgetyear", 50}, {"particulars", 400}, {"dvdate", 80}, {"dvnumber", 100}, {"status", 100}}
         CustomSubs.Datagrid_WidthColumn(VoucherDG, column_widths2)
 
-        Dim mysql2 As New MySQLCore
-        ' Office and budget year are taken from the first obligation row. The report runs up to
-        ' the server date.
-        Dim params As New Dictionary(Of String, Object) From {
-            {"_officeid", ObligationDG.Rows(0).Cells("officeid").Value},
-            {"_budgetyear", ObligationDG.Rows(0).Cells("budgetyear").Value},
-            {"accounttypeid", 1}, {"_datefrom", "2025-1-1"},
-            {"_dateto", DynamicFunctions.To_mysql_Date(InitializeTables.serverdate)}}
+        ' An obligation with no queue rows has no lines to balance.
+        If loadQueue_rw.Any Then
+            Dim mysql2 As New MySQLCore
+            ' Office and budget year are taken from the first obligation row. The report runs
+            ' from January 1 of that budget year up to the server date.
+            Dim params As New Dictionary(Of String, Object) From {
+                {"_officeid", ObligationDG.Rows(0).Cells("officeid").Value},
+                {"_budgetyear", ObligationDG.Rows(0).Cells("budgetyear").Value},
+                {"accounttypeid", 1}, {"_datefrom", $"{ObligationDG.Rows(0).Cells("budgetyear").Value}-1-1"},
+                {"_dateto", DynamicFunctions.To_mysql_Date(InitializeTables.serverdate)}}
 
-        Dim startDT As DataTable = mysql2.MySQL_Datatable("reports_pbo_saob_sortoffices", params)
-        If startDT IsNot Nothing Then
-            For Each sdt_row As DataRow In startDT.Rows
-                ' The TOTAL summary row is not an account and is skipped.
-                If sdt_row("ACCOUNT CODE") <> "TOTAL" Then
-                    ' Only accounts that belong to this obligation get an allotment balance
-                    ' written.
-                    If acctlist.Contains(sdt_row("acctid")) Then
-                        For Each rw As DataGridViewRow In ObligationDG.Rows
-                            If rw.Cells("acctid").Value = sdt_row("acctid") Then
-                                rw.Cells("balance").Value = sdt_row("ALLOTMENT BALANCE")
-                            End If
-                        Next
+            Dim startDT As DataTable = mysql2.MySQL_Datatable("reports_pbo_saob_sortoffices", params)
+            If startDT IsNot Nothing Then
+                For Each sdt_row As DataRow In startDT.Rows
+                    ' The TOTAL summary row is not an account and is skipped.
+                    If sdt_row("ACCOUNT CODE") <> "TOTAL" Then
+                        ' Only accounts that belong to this obligation get an allotment balance
+                        ' written.
+                        If acctlist.Contains(sdt_row("acctid")) Then
+                            For Each rw As DataGridViewRow In ObligationDG.Rows
+                                If Not IsDBNull(rw.Cells("acctid").Value) AndAlso rw.Cells("acctid").Value = sdt_row("acctid") Then
+                                    rw.Cells("balance").Value = sdt_row("ALLOTMENT BALANCE")
+                                End If
+                            Next
+                        End If
                     End If
-                End If
-            Next
+                Next
+            End If
         End If
 
         'TRANSACTION

@@ -117,8 +117,11 @@ Partial Public Class ObligationQueue
                                            row("officeid") = isprogram.Rows(0).Item("officeid") AndAlso
                                            row("budgetyear") = isprogram.Rows(0).Item("budgetyear")
                 Dim firstRow As DataRow = bindingprogram.FirstOrDefault
-                PPAsLabel.Text = firstRow("PPAs")
-                PPAsCode.Text = firstRow("aipcode")
+                ' When no appropriation matches, both labels keep their current text.
+                If firstRow IsNot Nothing Then
+                    PPAsLabel.Text = firstRow("PPAs")
+                    PPAsCode.Text = firstRow("aipcode")
+                End If
             Else
                 PPAsLabel.Text = ""
                 PPAsCode.Text = "Regular Transaction Accounts"
@@ -151,7 +154,7 @@ Partial Public Class ObligationQueue
             param.Add("_officeid", ObligationDG.Rows(0).Cells("officeid").Value)
             param.Add("_budgetyear", ObligationDG.Rows(0).Cells("budgetyear").Value)
             param.Add("accounttypeid", 1)
-            param.Add("_datefrom", "2025-1-1")
+            param.Add("_datefrom", $"{ObligationDG.Rows(0).Cells("budgetyear").Value}-1-1")
             param.Add("_dateto", To_mysql_Date(serverdate))
             Dim FundsData As DataTable = sqlquery.MySQL_Datatable("reports_pbo_saob_sortoffices", param)
             ' With no funds data, balances stay as loaded from the queue table.
@@ -163,7 +166,7 @@ Partial Public Class ObligationQueue
 
                 For Each row As DataGridViewRow In ObligationDG.Rows
                     ' Every line with the matching account id gets the same allotment balance.
-                    If row.Cells("acctid").Value = rw("acctid") Then
+                    If Not IsDBNull(row.Cells("acctid").Value) AndAlso row.Cells("acctid").Value = rw("acctid") Then
                         row.Cells("balance").Value = rw("ALLOTMENT BALANCE")
                     End If
                 Next

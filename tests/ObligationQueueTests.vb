@@ -32,6 +32,28 @@ Public Class ObligationQueueTests
         Using boxes = Modals.Reply(DialogResult.OK), q = Open(6)
             Assert.Equal("HEALTH CARAVAN", q.PPAsLabel.Text)
             Assert.Equal("3000-100-1", q.PPAsCode.Text)
+            ' A reload whose program has no appropriation keeps the labels and closes its overlay.
+            TestDatabase.Exec("UPDATE pbo_obligationqueue SET transidprogram = 8 WHERE id = 5")
+            Click(q.ReloadBtn)
+            Assert.Equal("HEALTH CARAVAN", q.PPAsLabel.Text)
+            Assert.Empty(Application.OpenForms.OfType(Of Opaque))
+        End Using
+        ' An OBR with no lines yet opens with an empty list.
+        Using boxes = Modals.Reply(DialogResult.OK), q = Open(5)
+            Assert.Empty(RowsOf(q.ObligationDG))
+            Assert.False(q.IsDisposed)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TheBalanceOfAnEarlierBudgetYearCountsFromThatYearsStart()
+        TestDatabase.Exec("INSERT INTO pbo_appropriation (id, budgetyear, officeid, registryid, acctid, amount, logdate) VALUES (7, 2024, 101, 2, 3, 50000, '2024-01-01');
+            INSERT INTO pbo_allotment (approid, aronumber, amount, datereleased) VALUES (7, 'ARO-2024', 40000, '2024-01-02');
+            INSERT INTO pbo_obligationqueue (obrqueueid, obligationid, acctid, registryid, officeid, budgetyear, obrnumber, accountdetails, amount, status, logdate) VALUES (6, 5, 3, 2, 101, 2024, '0099', 'Office Supplies Expenses', 500, 'CLASSIFIED', '2024-01-03')")
+        Using boxes = Modals.Reply(DialogResult.OK), q = Open(5)
+            Assert.Equal(40000D, CDec(RowsOf(q.ObligationDG)(0).Cells("balance").Value))
+            Click(q.ReloadBtn)
+            Assert.Equal(40000D, CDec(RowsOf(q.ObligationDG)(0).Cells("balance").Value))
         End Using
     End Sub
 
