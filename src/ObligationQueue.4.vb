@@ -35,6 +35,7 @@ Partial Public Class ObligationQueue
                 End If
             Else
                 MsgBox("Entry is invalid.")
+                LoadingForm.Dispose() 'Dispose loading form
                 Return
             End If
 
@@ -181,9 +182,9 @@ Partial Public Class ObligationQueue
                     Else
                         .Cells("dvamount").Style.ForeColor = Color.Black
                         .Cells("accountdetails").ErrorText = ""
-                        ' Each Enter overwrites the flag, so it reflects only the most recently
-                        ' confirmed row.
-                        AllowSaveChanges = True
+                        ' The flag allows saving only while no row is still marked as exceeding
+                        ' its amount.
+                        AllowSaveChanges = TransactVoucherDG.Rows.Cast(Of DataGridViewRow).All(Function(r) r.Cells("accountdetails").ErrorText = "")
                     End If
                 End With
             End If

@@ -145,6 +145,21 @@ Public Class ObligationQueueTests
     End Sub
 
     <Fact>
+    Public Sub AnUpdateIsRefusedWhileAnyLineExceedsItsAmount()
+        TestDatabase.Exec("INSERT INTO pbo_obligationvoucherdetail (obrvoucherid, obrqueueid, acctid, officeid, registryid, accountdetails, dvamount) VALUES (1, 3, 2, 101, 2, 'Traveling Expenses - Local', 0)")
+        InitializeTables.Main()
+        Using boxes = Modals.Reply(DialogResult.Yes), q = Open(2)
+            ClickCell(q.VoucherDG, 0, "voucherbtn")
+            Dim grid = q.TransactVoucherDG
+            TypeAndEnter(grid, 0, "dvamount", "25000")
+            TypeAndEnter(grid, 1, "dvamount", "100")
+            Click(q.UpdateBtn)
+            Assert.Equal({"Sorry, but the disbursement amount is greater than the obligation amount."}, boxes.Said)
+        End Using
+        Assert.Equal("5000.00", TestDatabase.Query("SELECT dvamount FROM pbo_obligationvoucherdetail WHERE id = 1").Rows(0)(0).ToString)
+    End Sub
+
+    <Fact>
     Public Sub ReturnForCancellationReloadAndTheBlockedStatuses()
         Using boxes = Modals.Reply(DialogResult.Yes), q = Open(2)
             Click(q.ReturnBtn)
