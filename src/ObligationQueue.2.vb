@@ -12,6 +12,8 @@ Partial Public Class ObligationQueue
     Private ReadOnly TransObligationID As New List(Of Integer)
     Private editmode As Boolean = False
     Private errorCount As Boolean = False
+    ' The voucher grid's amount formatting, kept so that the next add or open can remove it.
+    Private voucherCellFormatting As DataGridViewCellFormattingEventHandler
 
     ''' <summary>
     ''' InitializeComponent must run before the With block, because the text boxes are only created

@@ -270,8 +270,12 @@ Partial Public Class ObligationQueue
             Dim columnsize As New Dictionary(Of String, Integer) From {{"accountdetails", 400}}
             CustomSubs.Datagrid_WidthColumn(TransactVoucherDG, columnsize)
 
-            AddHandler TransactVoucherDG.CellFormatting, CustomAddHandlers.Datagrid_TwoDecimalFormat(TransactVoucherDG, doubleCellFormat, False, False, True)
+            ' The handlers of an earlier add or open are removed first, so only one of each runs.
+            RemoveHandler TransactVoucherDG.CellFormatting, voucherCellFormatting
+            voucherCellFormatting = CustomAddHandlers.Datagrid_TwoDecimalFormat(TransactVoucherDG, doubleCellFormat, False, False, True)
+            AddHandler TransactVoucherDG.CellFormatting, voucherCellFormatting
 
+            RemoveHandler TransactVoucherDG.EditingControlShowing, AddressOf Voucher_EditingControlShowing
             AddHandler TransactVoucherDG.EditingControlShowing, AddressOf Voucher_EditingControlShowing
 
             For Each row As DataGridViewRow In ObligationDG.Rows
@@ -371,8 +375,12 @@ Partial Public Class ObligationQueue
                     Dim columnsize As New Dictionary(Of String, Integer) From {{"accountdetails", 500}}
                     CustomSubs.Datagrid_WidthColumn(TransactVoucherDG, columnsize)
 
-                    AddHandler TransactVoucherDG.CellFormatting, CustomAddHandlers.Datagrid_TwoDecimalFormat(TransactVoucherDG, doubleCellFormat, False, False, True)
+                    ' The handlers of an earlier add or open are removed first, so only one of each runs.
+                    RemoveHandler TransactVoucherDG.CellFormatting, voucherCellFormatting
+                    voucherCellFormatting = CustomAddHandlers.Datagrid_TwoDecimalFormat(TransactVoucherDG, doubleCellFormat, False, False, True)
+                    AddHandler TransactVoucherDG.CellFormatting, voucherCellFormatting
 
+                    RemoveHandler TransactVoucherDG.EditingControlShowing, AddressOf Voucher_EditingControlShowing
                     AddHandler TransactVoucherDG.EditingControlShowing, AddressOf Voucher_EditingControlShowing
 
                     Dim sqlquery As New MySQLCore
@@ -396,14 +404,13 @@ Partial Public Class ObligationQueue
                         TransactVoucherDG.CancelEdit()
 
                         ' When an account has no matching obligation row, FirstOrDefault gives
-                        ' Nothing. The exception is swallowed, and that row and the rows after it
-                        ' keep an empty amount.
+                        ' Nothing and only that row keeps an empty amount.
                         Try
                             'Fll the amount cell used for computing the obr to differentiate the dvamount to the obligation balance
                             For Each row As DataGridViewRow In TransactVoucherDG.Rows
                                 row.Cells("amount").Value = (From datarow As DataGridViewRow In ObligationDG.Rows
-                                                             Where datarow.Cells("acctid").Value = row.Cells("acctid").Value
-                                                             ).FirstOrDefault.Cells("amount").Value
+                                                             Where Not IsDBNull(datarow.Cells("acctid").Value) AndAlso datarow.Cells("acctid").Value = row.Cells("acctid").Value
+                                                             ).FirstOrDefault?.Cells("amount").Value
                             Next
                         Catch ex As Exception
                             Err.Clear()
