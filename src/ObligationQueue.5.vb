@@ -227,10 +227,11 @@ ProceedEnd:
             DVDateLabel.Text = "DV DATE"
             ' errorCount is a flag: False means the date is valid.
             errorCount = False
-            ' Moves straight to the amount cell of the first voucher row, so that grid needs at
-            ' least one row.
-            TransactVoucherDG.CurrentCell = TransactVoucherDG.Rows(0).Cells("dvamount")
-            TransactVoucherDG.BeginEdit(True)
+            ' Moves straight to the amount cell of the first voucher row, when the grid has one.
+            If TransactVoucherDG.Rows.Count > 0 Then
+                TransactVoucherDG.CurrentCell = TransactVoucherDG.Rows(0).Cells("dvamount")
+                TransactVoucherDG.BeginEdit(True)
+            End If
         Else
             DVDateLabel.BackColor = Color.Red
             DVDateLabel.Text = "ERROR!"

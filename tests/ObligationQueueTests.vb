@@ -60,6 +60,9 @@ Public Class ObligationQueueTests
     <Fact>
     Public Sub AddAVoucherChecksTheBalanceAndDateThenSavesItEverywhere()
         Using boxes = Modals.Reply(DialogResult.Yes), q = Open(2)
+            ' A date typed before the voucher is started.
+            q.DVDate.Text = "0315"
+            Assert.Equal("DV DATE", q.DVDateLabel.Text)
             Click(q.AddBtn)
             Dim grid = q.TransactVoucherDG
             Assert.Equal(2, RowsOf(grid).Count)
