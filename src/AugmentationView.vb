@@ -5,6 +5,8 @@ Imports Bunifu.Framework.UI
 ''' chosen record.
 ''' </summary>
 Public Class AugmentationView
+    ''' <summary>The amount formatters that the open button last added to the detail grids.</summary>
+    Private SourceFormat, TargetFormat As DataGridViewCellFormattingEventHandler
 
     Private Sub AugmentationView_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim core As New MySQLCore
@@ -23,7 +25,7 @@ Public Class AugmentationView
 
         For Each dgr As DataGridViewRow In AugmentationDG.Rows
             Dim row As DataRow = gl_offices.AsEnumerable.Where(Function(data) data("officeid") = dgr.Cells("officeid").Value).FirstOrDefault
-            dgr.Cells("office").Value = If(row("officeaccronym"), "N/A")
+            dgr.Cells("office").Value = If(row?("officeaccronym"), "N/A")
         Next
 
         Dim HideColumns As New List(Of String) From {"id", "qrcode", "officeid", "userid", "revofficerid", "ordinanceno", "accounttype", "lastupdate"}
@@ -110,18 +112,21 @@ Public Class AugmentationView
 
                             For Each dgr As DataGridViewRow In SourceDG.Rows
                                 Dim row1 As DataRow = gl_offices.AsEnumerable.Where(Function(data) data("officeid") = dgr.Cells("officeid").Value).FirstOrDefault
-                                dgr.Cells("office").Value = If(row1("officeaccronym"), "N/A")
+                                dgr.Cells("office").Value = If(row1?("officeaccronym"), "N/A")
 
                                 Dim row2 As DataRow = gl_accounts.AsEnumerable.Where(Function(data) data("id") = dgr.Cells("accountid").Value).FirstOrDefault
                                 ' Shows code and description together, e.g. code 5-01 with
-                                ' description Salaries gives "5-01 - Salaries".
-                                dgr.Cells("account").Value = String.Format("{0} - {1}", row2("accountcode"), row2("accountdescription"))
+                                ' description Salaries gives "5-01 - Salaries"; an unknown account shows N/A.
+                                dgr.Cells("account").Value = If(row2 Is Nothing, "N/A", String.Format("{0} - {1}", row2("accountcode"), row2("accountdescription")))
 
 
                             Next
 
                             SourceLabel.Text = "SOURCE OF FUND/S"
-                            AddHandler SourceDG.CellFormatting, CustomAddHandlers.Datagrid_TwoDecimalFormat(SourceDG, ColumnFormats, True, False, True)
+                            ' The last click's formatter is removed first, so each click leaves one.
+                            RemoveHandler SourceDG.CellFormatting, SourceFormat
+                            SourceFormat = CustomAddHandlers.Datagrid_TwoDecimalFormat(SourceDG, ColumnFormats, True, False, True)
+                            AddHandler SourceDG.CellFormatting, SourceFormat
                             SourceDG.ColumnHeadersDefaultCellStyle.Font = New Font("Tahoma", 9.75F, FontStyle.Bold)
                         Else
                             SourceDG.DataSource = Nothing
@@ -146,15 +151,17 @@ Public Class AugmentationView
 
                             For Each dgr As DataGridViewRow In TargetDG.Rows
                                 Dim row1 As DataRow = gl_offices.AsEnumerable.Where(Function(data) data("officeid") = dgr.Cells("officeid").Value).FirstOrDefault
-                                dgr.Cells("office").Value = If(row1("officeaccronym"), "N/A")
+                                dgr.Cells("office").Value = If(row1?("officeaccronym"), "N/A")
 
                                 Dim row22 As DataRow = gl_accounts.AsEnumerable.Where(Function(data) data("id") = dgr.Cells("accountid").Value).FirstOrDefault
-                                dgr.Cells("account").Value = String.Format("{0} - {1}", row22("accountcode"), row22("accountdescription"))
+                                dgr.Cells("account").Value = If(row22 Is Nothing, "N/A", String.Format("{0} - {1}", row22("accountcode"), row22("accountdescription")))
 
                             Next
 
                             TargetLabel.Text = "DESTINATION OF FUND/S"
-                            AddHandler TargetDG.CellFormatting, CustomAddHandlers.Datagrid_TwoDecimalFormat(TargetDG, ColumnFormats, True, False, True)
+                            RemoveHandler TargetDG.CellFormatting, TargetFormat
+                            TargetFormat = CustomAddHandlers.Datagrid_TwoDecimalFormat(TargetDG, ColumnFormats, True, False, True)
+                            AddHandler TargetDG.CellFormatting, TargetFormat
                             TargetDG.ColumnHeadersDefaultCellStyle.Font = New Font("Tahoma", 9.75F, FontStyle.Bold)
                         Else
                             TargetDG.DataSource = Nothing

@@ -48,7 +48,9 @@ Partial Public Class CreateMultiVouchers
             ' ", ".
             VoucherNote.Text = String.Join(", ", Forms.ToArray())
 
-            Dim ObrData = pbo_obligationqueue.AsEnumerable.Where(Function(a) a("obrnumber").ToString = OBR.Value.Text.Substring(4)).CopyToDataTable
+            ' An OBR with no lines gives Nothing, as CopyToDataTable throws on no rows.
+            Dim ObrRows = pbo_obligationqueue.AsEnumerable.Where(Function(a) a("obrnumber").ToString = OBR.Value.Text.Substring(4))
+            Dim ObrData = If(ObrRows.Any, ObrRows.CopyToDataTable, Nothing)
             If ObrData IsNot Nothing Then
                 Dim IDS As String = ""
                 For index As Integer = 0 To ObrData.Rows.Count - 1
@@ -204,11 +206,12 @@ Partial Public Class CreateMultiVouchers
             Dim totaldisbursement2 As Double = Replace(SummarizeRow.Cells("disbursement").Value, ",", "")
             ' The summary cell still holds the previous total, so this difference is the column
             ' sum less that stored value. Example: summed 1,500.00, stored 500.00, difference
-            ' 1,000.00; with an amount total of 5,000.00 the summary balance becomes 4,000.00.
+            ' 1,000.00; with an amount total of 5,000.00 and 500.00 taken by earlier vouchers
+            ' (dvamount), the summary balance becomes 3,500.00.
             Dim disbursementdifference As Double = Totaldisbursement - totaldisbursement2
 
             Dim TotalAmount As Double = Replace(SummarizeRow.Cells("amount").Value, ",", "")
-            Dim Totalbalance As Double = TotalAmount - disbursementdifference
+            Dim Totalbalance As Double = TotalAmount - Replace(Datagrid_SummarizeTotal(TransactVoucherDG, "dvamount"), ",", "") - disbursementdifference
 
             ' The stale total in this cell is zeroed before the column is summed again, so the new
             ' sum is not built on the old one.
@@ -222,6 +225,8 @@ Partial Public Class CreateMultiVouchers
 
         End If
     End Sub
+    ''' <summary>The amount formatter that the last OBR button click added to ObligationDG.</summary>
+    Private ObligationFormat As DataGridViewCellFormattingEventHandler
     Private Sub ObrButtons_Click(sender As Object, e As EventArgs)
         Dim ObrButton As Button = DirectCast(sender, Button)
         ' Buttons are matched to obligations by their OBR number, which the tag carries after
@@ -239,11 +244,13 @@ Partial Public Class CreateMultiVouchers
         OBRNumber.Text = DetailsData!obrnumber.ToString
         StatusText.Text = DetailsData!status.ToString
         TotalAmountText.Text = CDbl(DetailsData!totalamount).ToString("N2")
-        DateOfEntryText.Text = CDate(DetailsData!logdate).ToString("MMMM dd, yyyy hh:mm:ss")
+        DateOfEntryText.Text = CDate(DetailsData!logdate).ToString("MMMM dd, yyyy hh:mm:ss tt")
         NoteText.Text = DetailsData!note.ToString
 
 
-        Dim Data = pbo_obligationqueue.AsEnumerable.Where(Function(a) a("obligationid") = Obr).CopyToDataTable
+        ' An obligation with no lines gets an empty table, as CopyToDataTable throws on no rows.
+        Dim QueueRows = pbo_obligationqueue.AsEnumerable.Where(Function(a) a("obligationid") = Obr)
+        Dim Data = If(QueueRows.Any, QueueRows.CopyToDataTable, pbo_obligationqueue.Clone)
         Dim hidecolumn2 As New List(Of String) From {"id", "obligationid", "transid", "userid", "allotmentid", "acctid", "registryid", "transidprogram", "officeid", "budgetyear", "audited", "unobligated", "logdate"}
 
         ObligationDG.DataSource = Data
@@ -278,12 +285,12 @@ Partial Public Class CreateMultiVouchers
 
         'Parameters for SAOB
         Dim parameters As New Dictionary(Of String, Object)
-        ' Office and budget year come from the first queue row, which assumes all lines of one
-        ' obligation share them. The grid needs at least one row here.
-        parameters.Add("_officeid", ObligationDG.Rows(0).Cells("officeid").Value)
-        parameters.Add("_budgetyear", ObligationDG.Rows(0).Cells("budgetyear").Value)
+        ' Office and budget year come from the obligation, whose lines share them, so an
+        ' obligation with no lines needs no row here. The range starts on January 1 of that year.
+        parameters.Add("_officeid", DetailsData!officeid)
+        parameters.Add("_budgetyear", CDate(DetailsData!budgetyear).Year)
         parameters.Add("accounttypeid", 1)
-        parameters.Add("_datefrom", "2025-1-1")
+        parameters.Add("_datefrom", $"{CDate(DetailsData!budgetyear).Year}-1-1")
         parameters.Add("_dateto", To_mysql_Date(serverdate))
 
 
@@ -319,7 +326,10 @@ Partial Public Class CreateMultiVouchers
 
 
         Dim BunifuCustom As New List(Of String) From {"amount", "dvamount", "balance"}
-        AddHandler ObligationDG.CellFormatting, Datagrid_TwoDecimalFormat(ObligationDG, BunifuCustom, False, False, True)
+        ' The last click's formatter is removed first, so each click leaves one.
+        RemoveHandler ObligationDG.CellFormatting, ObligationFormat
+        ObligationFormat = Datagrid_TwoDecimalFormat(ObligationDG, BunifuCustom, False, False, True)
+        AddHandler ObligationDG.CellFormatting, ObligationFormat
 
     End Sub
 End Class

@@ -25,7 +25,7 @@ Public Module CustomAddHandlers
                            ' and then "12.34". F4 still rounds at the fourth place first, so
                            ' 1.99999 shows as 2.00.
                            Dim lessestimate = Math.Abs(value).ToString("F4")
-                           Dim result = lessestimate.Substring(0, lessestimate.IndexOf(".") + 3)
+                           Dim result = lessestimate.Substring(0, lessestimate.IndexOf(CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator) + 3)
 
 
                            If value < 0 Then
@@ -139,7 +139,7 @@ Public Module CustomAddHandlers
         ' copied, so they override the same keys.
         If column?.Count > 0 Then
             For Each col In column
-                row(col) = Nothing
+                row(col) = DBNull.Value
             Next
         End If
 

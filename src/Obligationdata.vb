@@ -17,7 +17,8 @@ Public Class Obligationdata
         Status.Text = _obligationdt.Rows(0)("status")
         Note.Text = (_obligationdt.Rows(0)("note").ToString)
         ' The stored budget year must parse as a date; only its year is shown, e.g. "2025-01-01"
-        ' shows 2025. This text is also sent as the budget-year parameter below.
+        ' shows 2025. This text is also sent as the budget-year parameter below, and the balances
+        ' are taken from January 1 of that year.
         BudgetYear.Text = CDate(_obligationdt.Rows(0)("budgetyear").ToString).Year
 
         DisbursementDG.DataSource = _obligationdt
@@ -39,7 +40,7 @@ Public Class Obligationdata
             {"_officeid", _obligationdt.Rows(0)("officeid")},
             {"_budgetyear", BudgetYear.Text},
             {"accounttypeid", 1},
-            {"_datefrom", "2025-1-1"},
+            {"_datefrom", $"{BudgetYear.Text}-1-1"},
             {"_dateto", To_mysql_Date(serverdate)}
         }
         Dim dt = sqlcon.MySQL_Datatable("reports_pbo_saob_sortoffices", parameters1)
@@ -212,6 +213,7 @@ Public Class Obligationdata
                             form.Controls.Add(dgrid)
                             ' The detail window is modal, so this form waits until it is closed.
                             form.ShowDialog()
+                            form.Dispose()
                         End If
 
                 End Select

@@ -4,6 +4,13 @@ Public Class AugmentationAndObligationDataTests
         TestDatabase.LoadSample()
     End Sub
 
+    ''' <summary>An OBR of budget year 2024, with one line and its account's allotment released that year.</summary>
+    Friend Const OldYearOBR As String =
+        "INSERT INTO pbo_appropriation (id, budgetyear, officeid, accounttypeid, registryid, acctid, transid, transidprogram, transidproject, sourceid, orgid, PPAs, aipcode, amount, logdate) VALUES (7, 2024, 101, 1, 2, 3, 0, 0, 0, 0, 0, '', '', 90000, '2024-01-01');
+         INSERT INTO pbo_allotment (approid, aronumber, amount, datereleased) VALUES (7, 'ARO-2024', 40000, '2024-01-01');
+         INSERT INTO pbo_obligation (id, obligationid, transid, officeid, budgetyear, obrnumber, payee, particulars, totalamount, status, logdate) VALUES (7, 7, 5007, 101, '2024-01-01', '0098', 'OLD SUPPLIER', 'Supplies of 2024', 1000, 'CLASSIFIED', '2024-01-02');
+         INSERT INTO pbo_obligationqueue (id, obrqueueid, obligationid, acctid, registryid, officeid, budgetyear, obrnumber, accountdetails, amount, status, logdate) VALUES (6, 6, 7, 3, 2, 101, 2024, '0098', 'Office Supplies Expenses', 1000, 'CLASSIFIED', '2024-01-02');"
+
     <Fact>
     Public Sub AugmentationViewListsRecordsAndOpensTheirSourceAndDestinationLines()
         Using boxes = Modals.Reply(DialogResult.OK), view As New AugmentationView
@@ -29,6 +36,22 @@ Public Class AugmentationAndObligationDataTests
             Assert.Empty(boxes.Said)
             Click(view.ExitBtn)
             Assert.True(view.IsDisposed)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AugmentationViewShowsNAForAnOfficeOrAccountNoLongerListed()
+        TestDatabase.Exec("INSERT INTO pbo_augmentationid (id, augmentyr, justification, totalamount, status, officeid) VALUES (3, YEAR(NOW()), 'Moved funds', 500, 'APPROVED', 199);
+            INSERT INTO pbo_augsourcedetail (augmentationid, officeid, detailid, accountid, registryid, amount, status) VALUES (3, 199, 3, 99, 2, 500, 'APPROVED');
+            INSERT INTO pbo_augtargetdetail (augmentationid, officeid, detailid, accountid, registryid, amount, status) VALUES (3, 198, 2, 98, 2, 500, 'APPROVED');")
+        Using boxes = Modals.Reply(DialogResult.OK), view As New AugmentationView
+            view.Show()
+            Pump()
+            Assert.Equal({"PGO", "PHO", "N/A"}, RowsOf(view.AugmentationDG).Select(Function(r) r.Cells("office").Value.ToString))
+            ClickCell(view.AugmentationDG, 2, "openbtn")
+            Assert.Equal({"N/A|N/A"}, RowsOf(view.SourceDG).Select(Function(r) $"{r.Cells("office").Value}|{r.Cells("account").Value}"))
+            Assert.Equal({"N/A|N/A"}, RowsOf(view.TargetDG).Select(Function(r) $"{r.Cells("office").Value}|{r.Cells("account").Value}"))
+            Assert.Empty(boxes.Said)
         End Using
     End Sub
 
@@ -62,6 +85,21 @@ Public Class AugmentationAndObligationDataTests
             Assert.Equal({"1"}, windows)
             Click(view.ExitBtn)
             Assert.True(view.IsDisposed)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ObligationdataBalanceCoversTheOBRsOwnBudgetYear()
+        TestDatabase.Exec(OldYearOBR)
+        InitializeTables.Main()
+        Dim obr = InitializeTables.pbo_obligation_query.Clone()
+        obr.ImportRow(InitializeTables.pbo_obligation_query.Select("id = 7")(0))
+        Using boxes = Modals.Reply(DialogResult.OK), view As New Obligationdata With {.Obligationdt = obr}
+            view.Show()
+            Pump()
+            Assert.Equal("2024", view.BudgetYear.Text)
+            Assert.Equal(40000D, CDec(RowsOf(view.DisbursementDG).Single.Cells("balance").Value))
+            Assert.Empty(boxes.Said)
         End Using
     End Sub
 End Class

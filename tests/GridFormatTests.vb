@@ -58,5 +58,9 @@ Public Class GridFormatTests
         Dim detached = CustomAddHandlers.Return_DictionaryToDatarow(table, New Dictionary(Of String, Object) From {{"id", 9}})
         Assert.Equal(DataRowState.Detached, detached.RowState)
         Assert.Equal(4, table.Rows.Count)
+
+        ' A numeric column listed to clear is left empty as well.
+        CustomAddHandlers.ReturnAndAcceptChangesNewRow(table, New Dictionary(Of String, Object) From {{"id", 4}, {"status", "NEW"}}, {"id"})
+        Assert.True(IsDBNull(table.Rows(4)("id")))
     End Sub
 End Class

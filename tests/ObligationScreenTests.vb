@@ -137,7 +137,7 @@ Public Class ObligationScreenTests
             Assert.Equal("DV-MULTI-1", RowOf(screen.ObligationDG, "0002").Cells("dvnumber").Value)
             Assert.Empty(Obligation.multiDV)
         End Using
-        Assert.Equal({"0001:12000;0002:15000;0002:10000;TOTAL:", "0002|OFFICE WAREHOUSE INC.|PROVINCIAL GOVERNOR'S OFFICE|2", "13,500.25|28,499.75"}, seen)
+        Assert.Equal({"0001:12000;0002:15000;0002:10000;TOTAL:", "0002|OFFICE WAREHOUSE INC.|PROVINCIAL GOVERNOR'S OFFICE|2", "13,500.25|23,499.75"}, seen)
         Dim voucher = TestDatabase.Query("SELECT * FROM pbo_obligationvoucher WHERE dvnumber = 'DV-MULTI-1'").Rows(0)
         Assert.Equal("1,2", voucher("obrmultivoucherid"))
         Assert.Equal(13500.25D, CDec(voucher("totalamount")))
@@ -188,5 +188,50 @@ Public Class ObligationScreenTests
         Assert.Equal({"1 | 0001 | 12000.00 | 0.00 | 12000", "2 | 0002 | 30000.00 | 15000 | 10000"},
                      printed.ToString.Split({vbCrLf, vbLf}, StringSplitOptions.RemoveEmptyEntries))
         Assert.Equal(0, CInt(TestDatabase.Query("SELECT COUNT(*) FROM pbo_obligationvoucher WHERE dvnumber = 'DV-X'").Rows(0)(0)))
+    End Sub
+
+    <Fact>
+    Public Sub MultiVoucherTakesAnOBRWithNoLinesAndASaveWithOnlyTheTotalTyped()
+        TestDatabase.Exec("INSERT INTO pbo_obligation (id, obligationid, transid, officeid, budgetyear, obrnumber, payee, particulars, totalamount, status) VALUES (7, 7, 5007, 101, MAKEDATE(YEAR(NOW()), 1), '0007', 'NO LINES YET', 'Lines to follow', 100, 'CLASSIFIED')")
+        InitializeTables.Main()
+        Dim h = Host()
+        Dim seen As New List(Of String)
+        Using boxes = New Modals(Sub(f)
+                                     Dim m = TryCast(f, CreateMultiVouchers)
+                                     If m Is Nothing Then
+                                         f.DialogResult = DialogResult.No
+                                         Return
+                                     End If
+                                     seen.Add(String.Join(";", RowsOf(m.TransactVoucherDG).Select(Function(r) r.Cells("obrnumber").Value)))
+                                     Click(m.ObrFlowPanel.Controls.OfType(Of Button).Single(Function(b) b.Text = "0007"))
+                                     seen.Add($"{m.OBRNumber.Text}|{m.PayeeText.Text}|{RowsOf(m.ObligationDG).Count}")
+                                     m.DVNumber.Text = "DV-7"
+                                     m.DVDate.Text = "0401"
+                                     m.TotalVoucherAmount.Text = "100"
+                                     Click(m.SaveBtn)
+                                     seen.Add(Application.OpenForms.OfType(Of Opaque).Count.ToString)
+                                     m.Close()
+                                 End Sub), window = h.Item1
+            Dim screen = h.Item2
+            Tick(screen.ObligationDG, RowOf(screen.ObligationDG, "0001").Index, "chkbtn")
+            Tick(screen.ObligationDG, RowOf(screen.ObligationDG, "0007").Index, "chkbtn")
+            Click(screen.CreateVoucherBtn)
+            Assert.Equal({"Do you want to save this new Disbursement Voucher?"}, boxes.Said.Skip(1))
+        End Using
+        Assert.Equal({"0001;TOTAL", "0007|NO LINES YET|0", "0"}, seen)
+    End Sub
+
+    <Fact>
+    Public Sub MultiVoucherBudgetBalanceCoversTheOBRsOwnBudgetYear()
+        TestDatabase.Exec(AugmentationAndObligationDataTests.OldYearOBR)
+        InitializeTables.Main()
+        Obligation.obrID(7) = New Button With {.Text = "OBR 0098"}
+        Using m As New CreateMultiVouchers
+            m.ObrFlowPanel.Controls.Add(New Button With {.Text = "0098"})
+            m.Show()
+            Pump()
+            Click(m.ObrFlowPanel.Controls.OfType(Of Button).Single)
+            Assert.Equal({"3:40000.00"}, RowsOf(m.ObligationDG).Select(Function(r) $"{r.Cells("acctid").Value}:{r.Cells("balance").Value}"))
+        End Using
     End Sub
 End Class
