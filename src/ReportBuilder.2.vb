@@ -102,10 +102,11 @@ Partial Public Class ReportBuilder
                                                  Else
                                                      validyear = inputyear
                                                  End If
-                                                 ' On Enter only the start picker gets the new year.
-                                                 ' Leaving the field also moves the end picker, so
-                                                 ' the two paths can give different ranges.
-                                                 DateTimePicker1.Value = New Date(validyear, DateTimePicker1.Value.Month, DateTimePicker1.Value.Day)
+                                                 ' Enter moves both pickers to the new year, as
+                                                 ' leaving the field does; February 29 becomes the
+                                                 ' 28th in a year that has none.
+                                                 DateTimePicker1.Value = New Date(validyear, DateTimePicker1.Value.Month, Math.Min(DateTimePicker1.Value.Day, Date.DaysInMonth(validyear, DateTimePicker1.Value.Month)))
+                                                 DateTimePicker2.Value = New Date(validyear, DateTimePicker2.Value.Month, Math.Min(DateTimePicker2.Value.Day, Date.DaysInMonth(validyear, DateTimePicker2.Value.Month)))
                                              Else
                                                  ReportYr.Text = ""
                                              End If
@@ -124,9 +125,10 @@ Partial Public Class ReportBuilder
                                                End If
                                                ' The month and day already in each picker are kept
                                                ' and only the year changes. For example, Mar 5
-                                               ' becomes Mar 5 of the chosen year.
-                                               DateTimePicker1.Value = New Date(validyear, DateTimePicker1.Value.Month, DateTimePicker1.Value.Day)
-                                               DateTimePicker2.Value = New Date(validyear, DateTimePicker2.Value.Month, DateTimePicker2.Value.Day)
+                                               ' becomes Mar 5 of the chosen year, and Feb 29 becomes
+                                               ' Feb 28 in a year without it.
+                                               DateTimePicker1.Value = New Date(validyear, DateTimePicker1.Value.Month, Math.Min(DateTimePicker1.Value.Day, Date.DaysInMonth(validyear, DateTimePicker1.Value.Month)))
+                                               DateTimePicker2.Value = New Date(validyear, DateTimePicker2.Value.Month, Math.Min(DateTimePicker2.Value.Day, Date.DaysInMonth(validyear, DateTimePicker2.Value.Month)))
                                            Else
                                                ReportYr.Text = ""
                                            End If

@@ -89,7 +89,7 @@ Public Class ReportBuilderTests
             report.ReportYr.Text = "2031"
             Key(report.ReportYr, Keys.Enter)
             Assert.Equal(2031, report.DateTimePicker1.Value.Year)
-            Assert.Equal(year, report.DateTimePicker2.Value.Year)
+            Assert.Equal(2031, report.DateTimePicker2.Value.Year)
             LeaveFocus(report.ReportYr)
             Assert.Equal(2031, report.DateTimePicker2.Value.Year)
             report.ReportYr.Text = ""
@@ -104,6 +104,21 @@ Public Class ReportBuilderTests
             report.DateFrom.Text = "03-15"
             Key(report.DateFrom, Keys.Enter)
             Assert.Equal(New Date(2031, 3, 15), report.DateTimePicker1.Value.Date)
+            ' February 29 of a leap year becomes the 28th in a report year without it.
+            report.ReportYr.Text = "2028"
+            Key(report.ReportYr, Keys.Enter)
+            report.DateFrom.Text = "02-29"
+            Key(report.DateFrom, Keys.Enter)
+            report.ReportYr.Text = "2029"
+            Key(report.ReportYr, Keys.Enter)
+            Assert.Equal(New Date(2029, 2, 28), report.DateTimePicker1.Value.Date)
+            report.ReportYr.Text = "2028"
+            Key(report.ReportYr, Keys.Enter)
+            Key(report.DateFrom, Keys.Enter)
+            report.ReportYr.Text = "2030"
+            LeaveFocus(report.ReportYr)
+            Assert.Equal(New Date(2030, 2, 28), report.DateTimePicker1.Value.Date)
+            report.ReportYr.Text = ""
 
             report.DateFrom.Text = ""
             report.DateTo.Text = ""
