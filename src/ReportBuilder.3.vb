@@ -28,7 +28,8 @@ Partial Public Class ReportBuilder
             Dim approid As Integer
             If filtertype = "SECTORS" Then
                 ' This looks up the sector by the name shown in Sectors. If several rows share
-                ' that name, the first one's id is used; with no match, sectorid stays 0.
+                ' that name, the first one's id is used; with no match, sectorid stays 0. The row
+                ' filters keep the offices of this sector.
                 Dim rows = InitializeTables.gl_sectors.
                     Where(Function(data) data("sectorname") = Sectors.Text)
                 ' CopyToDataTable throws on an empty sequence, so Any is checked first.
@@ -53,7 +54,7 @@ Partial Public Class ReportBuilder
             End If
             ' The row filters and the detail windows' handlers read these values of the clicked row.
             entries = New t With {.gy = year, .gz = New u(Nothing) With {.hd = acctid, .he = registryid, .hf = transid, .hg = filtervalue,
-                .hh = grid.Rows(e.RowIndex).Cells("approid").Value, .hi = accountcode, .hj = caption, .hk = Me}}
+                .hh = grid.Rows(e.RowIndex).Cells("approid").Value, .hi = accountcode, .hj = caption, .hk = Me, .sectorid = sectorid}}
 
             ' Rows whose account code reads TOTAL open nothing, whichever column is clicked. A
             ' cell value of Nothing here throws and ends in the message box.

@@ -16,8 +16,8 @@ Partial Public Class ReportBuilder
 
         ''' <summary>
         ''' Row filter for entries. It matches acctid against gz.hd and scopes by filtertype to
-        ''' the sorted office or to registryid gz.he. It is limited to budget year gy or to the
-        ''' date range.
+        ''' the sorted office or to registryid gz.he (for sectors, of the sector's offices). It is
+        ''' limited to budget year gy or to the date range.
         ''' </summary>
         Friend Function hb(data As DataRow) As Boolean
             Select Case gz.hk.filtertype
@@ -39,12 +39,12 @@ Partial Public Class ReportBuilder
                         ' IsDBNull is checked first so that AndAlso stops before a DBNull
                         ' value reaches the equality comparison.
                         Return Not IsDBNull(data("registryid")) AndAlso data("registryid") = gz.he AndAlso data("acctid") = gz.hd AndAlso
-                            data("budgetyear") = gy AndAlso data("officeid") > 0
+                            data("budgetyear") = gy AndAlso data("officeid") > 0 AndAlso OfficeInSector(data)
                     End If
                     Return Not IsDBNull(data("registryid")) AndAlso data("registryid") = gz.he AndAlso data("acctid") = gz.hd AndAlso
                         CDate(data("logdate")).ToString("yyyy-MM-dd") >= gz.hk.datefromparam.ToString("yyyy-MM-dd") AndAlso
                         CDate(data("logdate")).ToString("yyyy-MM-dd") <= gz.hk.datetoparam.ToString("yyyy-MM-dd") AndAlso
-                        data("officeid") > 0
+                        data("officeid") > 0 AndAlso OfficeInSector(data)
                 Case "ALL"
                     If gz.hk.DateFrom.Text = "" Then
                         Return data("registryid") = gz.he AndAlso data("acctid") = gz.hd AndAlso data("budgetyear") = gy
@@ -77,13 +77,13 @@ Partial Public Class ReportBuilder
                     If gz.hk.DateFrom.Text = "" Then
                         Return Not IsDBNull(data("registryid")) AndAlso data("registryid") = gz.he AndAlso
                             Not IsDBNull(data("transidprogram")) AndAlso data("transidprogram") = gz.hf AndAlso
-                            data("budgetyear") = gy AndAlso data("officeid") > 0
+                            data("budgetyear") = gy AndAlso data("officeid") > 0 AndAlso OfficeInSector(data)
                     End If
                     Return Not IsDBNull(data("registryid")) AndAlso data("registryid") = gz.he AndAlso
                         Not IsDBNull(data("transidprogram")) AndAlso data("transidprogram") = gz.hf AndAlso
                         CDate(data("logdate")).ToString("yyyy-MM-dd") >= gz.hk.datefromparam.ToString("yyyy-MM-dd") AndAlso
                         CDate(data("logdate")).ToString("yyyy-MM-dd") <= gz.hk.datetoparam.ToString("yyyy-MM-dd") AndAlso
-                        data("officeid") > 0
+                        data("officeid") > 0 AndAlso OfficeInSector(data)
                 Case "ALL"
                     If gz.hk.DateFrom.Text = "" Then
                         Return data("registryid") = gz.he AndAlso Not IsDBNull(data("transidprogram")) AndAlso
@@ -112,6 +112,8 @@ Partial Public Class ReportBuilder
         Public hm As Func(Of DataRow, Boolean)
         Public hn As Func(Of DataRow, Boolean)
         Public ho As Func(Of DataRow, Boolean)
+        ''' <summary>The sector picked in Sectors, when the report is filtered by sectors.</summary>
+        Public sectorid As Integer
 
         ''' <summary>
         ''' Only hd through hj are copied from the previous instance. hk and the four delegates

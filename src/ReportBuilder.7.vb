@@ -194,6 +194,11 @@ Partial Public Class ReportBuilder
         Friend Function OfficeEntryOfYear(data As DataRow) As Boolean
             Return data("officeid") > 0 AndAlso data("budgetyear") = gy
         End Function
+
+        ''' <summary>An entry of an office of the sector picked in Sectors.</summary>
+        Friend Function OfficeInSector(data As DataRow) As Boolean
+            Return InitializeTables.gl_offices.AsEnumerable().Any(Function(o) o("officeid") = data("officeid") AndAlso o("sectorid") = gz.sectorid)
+        End Function
     End Class
 
     Partial Friend NotInheritable Class z

@@ -188,6 +188,18 @@ Public Class ReportBuilderTests
     End Sub
 
     <Fact>
+    Public Sub ASectorsObligationsAreThoseOfItsOfficesOnly()
+        Dim windows As New List(Of String)
+        Using boxes = Recording(windows), report = Open()
+            report.Sectors.SelectedIndex = report.Sectors.FindStringExact("SOCIAL SERVICES")
+            ' The travel lines are PGO's, of the other sector: none opens.
+            ClickCell(Find(Of DataGridView)(report, "mooedg"), 0, "OBLIGATION")
+            ClickCell(Find(Of DataGridView)(report, "codg"), 0, "OBLIGATION")
+        End Using
+        Assert.StartsWith("PHO,MEDTECH SUPPLY,0003,45000.00", Assert.Single(windows))
+    End Sub
+
+    <Fact>
     Public Sub AProjectsDisbursementOpensItsVoucherLinesWithTheirOBRs()
         Exec("INSERT INTO pbo_obligationvoucherdetail (obrvoucherid, obrqueueid, acctid, officeid, registryid, accounttypeid, transidprogram, accountdetails, dvamount, status) " &
              "VALUES (1, 5, 2, 101, 2, 2, 7, 'Traveling Expenses - Local', 3000, 'CLASSIFIED')")
