@@ -126,6 +126,7 @@ Partial Public Class ReportBuilder
                         ' ShowDialog blocks until the detail window closes. The fade overlay is
                         ' shown just before this call, so it stays up while the dialog is open.
                         reportform.ShowDialog()
+                        reportform.Dispose()
 
                     Case "ALLOTMENT"
                         Dim reportform As New Form With {.Size = New Point(500, 500),
@@ -209,6 +210,7 @@ Partial Public Class ReportBuilder
                         AddHandler reportform.FormClosed, AddressOf RefreshAfterForm
                         bgfadeform.Show()
                         reportform.ShowDialog()
+                        reportform.Dispose()
                     Case "OBLIGATION"
                         Dim reportform As Form
                         Dim datasource As New DataTable
@@ -321,9 +323,9 @@ Partial Public Class ReportBuilder
                                 bgfadeform = New Opaque With {.Size = Me.Size}
                                 AddHandler reportform.FormClosed, AddressOf RefreshAfterForm
                                 bgfadeform.Show()
-                                reportform.ShowDialog()
-
                                 print.Location = New Point(865, 1)
+                                reportform.ShowDialog()
+                                reportform.Dispose()
                             End If
                         Else
 
@@ -370,6 +372,7 @@ Partial Public Class ReportBuilder
 
                                 formloadtimer.Enabled = True
                                 reportform.ShowDialog()
+                                reportform.Dispose()
                             End If
                         End If
                     Case "DISBURSEMENT"
@@ -463,6 +466,7 @@ Partial Public Class ReportBuilder
                                 AddHandler reportform.FormClosed, AddressOf RefreshAfterForm
                                 bgfadeform.Show()
                                 reportform.ShowDialog()
+                                reportform.Dispose()
                             End If
                         Else
                             ' As with project obligations, this window has no header, print
@@ -508,6 +512,7 @@ Partial Public Class ReportBuilder
                                 reportform.Controls.Add(disgrid)
                                 formloadtimer.Enabled = True
                                 reportform.ShowDialog()
+                                reportform.Dispose()
                             End If
                         End If
                     Case "AUG. TO"
@@ -576,6 +581,7 @@ Partial Public Class ReportBuilder
                             AddHandler reportform.FormClosed, AddressOf RefreshAfterForm
                             bgfadeform.Show()
                             reportform.ShowDialog()
+                            reportform.Dispose()
                         End If
                     Case "AUG. FROM"
                         approid = grid.Rows(e.RowIndex).Cells("approid").Value
@@ -641,6 +647,7 @@ Partial Public Class ReportBuilder
                             AddHandler reportform.FormClosed, AddressOf RefreshAfterForm
                             bgfadeform.Show()
                             reportform.ShowDialog()
+                            reportform.Dispose()
 
                         End If
 
@@ -708,6 +715,7 @@ Partial Public Class ReportBuilder
                             bgfadeform.Show()
                             formloadtimer6.Enabled = True
                             reportform.ShowDialog()
+                            reportform.Dispose()
                         End If
 
                     Case "SAVINGS"
@@ -776,6 +784,7 @@ Partial Public Class ReportBuilder
                             AddHandler reportform.FormClosed, AddressOf RefreshAfterForm
                             bgfadeform.Show()
                             reportform.ShowDialog()
+                            reportform.Dispose()
                         End If
                     Case "ALLOTMENT BALANCE", "UNOBLIGATED BALANCE"
                         ' One small window serves both balance columns. The clicked header decides
@@ -837,6 +846,7 @@ Partial Public Class ReportBuilder
                         AddHandler reportform.FormClosed, AddressOf RefreshAfterForm
                         bgfadeform.Show()
                         reportform.ShowDialog()
+                        reportform.Dispose()
 
                 End Select
             End If

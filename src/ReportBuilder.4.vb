@@ -118,6 +118,10 @@ Partial Public Class ReportBuilder
                 CustomSubs.Datagrid_HideColumn(datagriddata, removecolums.ToArray())
                 Dim centerpanel = panelbottomdictionary(result)
                 Dim bottomlabel = labelbottomdictionary(result)
+                For Each removed In centerpanel.Controls.OfType(Of Label).Where(Function(l) l IsNot bottomlabel).ToList()
+                    removed.Font.Dispose()
+                    removed.Dispose()
+                Next
                 centerpanel.Controls.Clear()
                 bottomlabel.Text = "GRAND TOTAL"
                 bottomlabel.Font = New Font("Tahoma", 8.75, FontStyle.Bold)
@@ -203,6 +207,11 @@ Partial Public Class ReportBuilder
         ' The totals built in the first loop are removed here and built again, this time with the
         ' GRAND TOTAL label placed under the ACCOUNT CODE column.
         For Each panels In visiblebottompanels
+            ' The removed totals are released with their fonts; the GRAND TOTAL label is kept.
+            For Each removed In panels.Controls.OfType(Of Label).Where(Function(l) Not visiblebottomlabels.Contains(l)).ToList()
+                removed.Font.Dispose()
+                removed.Dispose()
+            Next
             panels.Controls.Clear()
         Next
         ' The visible lists are matched by position, so index cntr picks the grid, bottom label
@@ -252,6 +261,7 @@ Partial Public Class ReportBuilder
                                     rowsum += num
                                     If rowsum >= 0 Then
                                         ColumnsTotal.Text = $"{rowsum:N2}"
+                                        ColumnsTotal.ForeColor = Color.Blue
                                     Else
                                         ColumnsTotal.Text = $"({Math.Abs(rowsum):N2})"
                                         ColumnsTotal.ForeColor = Color.Red
@@ -424,7 +434,8 @@ Partial Public Class ReportBuilder
             End Select
 
         Catch ex As Exception
-            ' A bad DateFrom or DateTo makes Date.Parse throw; it ends here with no message shown.
+            ' A bad DateFrom or DateTo makes Date.Parse throw; it ends here in a message box.
+            MsgBox(Err.Description)
             Err.Clear()
         End Try
     End Sub

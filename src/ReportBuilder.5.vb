@@ -16,9 +16,9 @@ Partial Public Class ReportBuilder
         Dim dirPath = Environment.GetFolderPath(Environment.SpecialFolder.Desktop)
         ' A new account under Linux may have no Desktop folder yet.
         IO.Directory.CreateDirectory(dirPath)
-        ' Dots replace colons, which Windows forbids in file names. Seconds are included, so
-        ' exports made in the same minute get different names.
-        Dim filePath = String.Format("{0} {1:MM.dd.yyyy h.mm.ss}.xlsx", fileName, DateAndTime.Now)
+        ' Dots replace colons, which Windows forbids in file names. The 24-hour clock and the
+        ' seconds give exports made at different times of the day different names.
+        Dim filePath = String.Format("{0} {1:MM.dd.yyyy HH.mm.ss}.xlsx", fileName, DateAndTime.Now)
         Dim path = System.IO.Path.Combine(dirPath, filePath)
         Dim outputFile As IO.FileInfo = New IO.FileInfo(path)
         ' Names must match column names exactly. These columns are skipped in both the header row
@@ -299,7 +299,7 @@ Partial Public Class ReportBuilder
             xlWorkSheet.Cells(myRow + 4, 2).Style.Border.Bottom.Style = ExcelBorderStyle.Thin
             xlWorkSheet.Cells(myRow + 5, 2).Value = "Position"
             For centering = 4 To 5
-                xlWorkSheet.Cells(myRow + centering, 1).Style.HorizontalAlignment = ExcelHorizontalAlignment.Center
+                xlWorkSheet.Cells(myRow + centering, 2).Style.HorizontalAlignment = ExcelHorizontalAlignment.Center
             Next
 #Region "BORDERS"
             ' The borders cover row 8 through the last data row only. The signature block stays
