@@ -34,7 +34,7 @@ Module ReportCRPT
         If rptsubreports IsNot Nothing Then
             For Each srpt In rptsubreports
                 If subrptdoc IsNot Nothing Then
-                    rptdoc.Subreports(subrptname).SetDataSource(subrptdoc)
+                    rptdoc.Subreports(subrptname).SetDataSource(srpt.Value)
                 Else
                     rptdoc.Subreports(srpt.Key).SetDataSource(srpt.Value)
                 End If
@@ -58,6 +58,10 @@ Module ReportCRPT
 
         ' To Utilize WhenSavingDirecttoDB As Byte() 
         Dim QRCodeImageAsByteArray = ImageToByteArray(QRCodeImageAsBitmap)
+        QRCodeImageAsBitmap.Dispose()
+        qrCodeObject.Dispose()
+        qrData.Dispose()
+        qrGenerator.Dispose()
         Return QRCodeImageAsByteArray
     End Function
     Public Function ZxingQRCode(ByVal qrcode) As Byte()
@@ -70,8 +74,9 @@ Module ReportCRPT
                 .Width = 300, .Height = 300
             }
 
-            Dim bmp As Bitmap = barcode.Write(qrcode)
-            bmp.Save(ms, ImageFormat.Png)
+            Using bmp As Bitmap = barcode.Write(qrcode)
+                bmp.Save(ms, ImageFormat.Png)
+            End Using
             Return ms.ToArray
         End Using
     End Function

@@ -35,11 +35,11 @@ Public Class ReportTests
         Assert.Same(sub1, doc.Subreports("Lines").DataSource)
         Assert.Equal("2026", doc.ParameterValues("year"))
 
-        ' With a subreport document and its name, that document is handed to the named subreport.
+        ' With a subreport document and its name, the table is handed to the named subreport.
         Dim subdoc As New ReportDocument
         doc = ReportCRPT.RPTDocument(New ReportDocument, rptsubreports:=New Dictionary(Of String, DataTable) From {{"Lines", sub1}},
                                      subrptname:="Signatories", subrptdoc:=subdoc)
-        Assert.Same(subdoc, doc.Subreports("Signatories").DataSource)
+        Assert.Same(sub1, doc.Subreports("Signatories").DataSource)
         Assert.DoesNotContain("Lines", doc.Subreports.Names)
     End Sub
 
