@@ -323,8 +323,9 @@ Partial Public Class ReportBuilder
                                 bgfadeform = New Opaque With {.Size = Me.Size}
                                 AddHandler reportform.FormClosed, AddressOf RefreshAfterForm
                                 bgfadeform.Show()
-                                print.Location = New Point(865, 1)
                                 reportform.ShowDialog()
+
+                                print.Location = New Point(865, 1)
                                 reportform.Dispose()
                             End If
                         Else
