@@ -28,7 +28,8 @@ Partial Public Class ReportBuilder
             Dim approid As Integer
             If filtertype = "SECTORS" Then
                 ' This looks up the sector by the name shown in Sectors. If several rows share
-                ' that name, the first one's id is used; with no match, sectorid stays 0.
+                ' that name, the first one's id is used; with no match, sectorid stays 0. The row
+                ' filters keep the offices of this sector.
                 Dim rows = InitializeTables.gl_sectors.
                     Where(Function(data) data("sectorname") = Sectors.Text)
                 ' CopyToDataTable throws on an empty sequence, so Any is checked first.
@@ -53,7 +54,7 @@ Partial Public Class ReportBuilder
             End If
             ' The row filters and the detail windows' handlers read these values of the clicked row.
             entries = New t With {.gy = year, .gz = New u(Nothing) With {.hd = acctid, .he = registryid, .hf = transid, .hg = filtervalue,
-                .hh = grid.Rows(e.RowIndex).Cells("approid").Value, .hi = accountcode, .hj = caption, .hk = Me}}
+                .hh = grid.Rows(e.RowIndex).Cells("approid").Value, .hi = accountcode, .hj = caption, .hk = Me, .sectorid = sectorid}}
 
             ' Rows whose account code reads TOTAL open nothing, whichever column is clicked. A
             ' cell value of Nothing here throws and ends in the message box.
@@ -125,6 +126,7 @@ Partial Public Class ReportBuilder
                         ' ShowDialog blocks until the detail window closes. The fade overlay is
                         ' shown just before this call, so it stays up while the dialog is open.
                         reportform.ShowDialog()
+                        reportform.Dispose()
 
                     Case "ALLOTMENT"
                         Dim reportform As New Form With {.Size = New Point(500, 500),
@@ -208,6 +210,7 @@ Partial Public Class ReportBuilder
                         AddHandler reportform.FormClosed, AddressOf RefreshAfterForm
                         bgfadeform.Show()
                         reportform.ShowDialog()
+                        reportform.Dispose()
                     Case "OBLIGATION"
                         Dim reportform As Form
                         Dim datasource As New DataTable
@@ -323,6 +326,7 @@ Partial Public Class ReportBuilder
                                 reportform.ShowDialog()
 
                                 print.Location = New Point(865, 1)
+                                reportform.Dispose()
                             End If
                         Else
 
@@ -369,6 +373,7 @@ Partial Public Class ReportBuilder
 
                                 formloadtimer.Enabled = True
                                 reportform.ShowDialog()
+                                reportform.Dispose()
                             End If
                         End If
                     Case "DISBURSEMENT"
@@ -462,6 +467,7 @@ Partial Public Class ReportBuilder
                                 AddHandler reportform.FormClosed, AddressOf RefreshAfterForm
                                 bgfadeform.Show()
                                 reportform.ShowDialog()
+                                reportform.Dispose()
                             End If
                         Else
                             ' As with project obligations, this window has no header, print
@@ -507,6 +513,7 @@ Partial Public Class ReportBuilder
                                 reportform.Controls.Add(disgrid)
                                 formloadtimer.Enabled = True
                                 reportform.ShowDialog()
+                                reportform.Dispose()
                             End If
                         End If
                     Case "AUG. TO"
@@ -575,6 +582,7 @@ Partial Public Class ReportBuilder
                             AddHandler reportform.FormClosed, AddressOf RefreshAfterForm
                             bgfadeform.Show()
                             reportform.ShowDialog()
+                            reportform.Dispose()
                         End If
                     Case "AUG. FROM"
                         approid = grid.Rows(e.RowIndex).Cells("approid").Value
@@ -640,6 +648,7 @@ Partial Public Class ReportBuilder
                             AddHandler reportform.FormClosed, AddressOf RefreshAfterForm
                             bgfadeform.Show()
                             reportform.ShowDialog()
+                            reportform.Dispose()
 
                         End If
 
@@ -707,6 +716,7 @@ Partial Public Class ReportBuilder
                             bgfadeform.Show()
                             formloadtimer6.Enabled = True
                             reportform.ShowDialog()
+                            reportform.Dispose()
                         End If
 
                     Case "SAVINGS"
@@ -775,6 +785,7 @@ Partial Public Class ReportBuilder
                             AddHandler reportform.FormClosed, AddressOf RefreshAfterForm
                             bgfadeform.Show()
                             reportform.ShowDialog()
+                            reportform.Dispose()
                         End If
                     Case "ALLOTMENT BALANCE", "UNOBLIGATED BALANCE"
                         ' One small window serves both balance columns. The clicked header decides
@@ -836,6 +847,7 @@ Partial Public Class ReportBuilder
                         AddHandler reportform.FormClosed, AddressOf RefreshAfterForm
                         bgfadeform.Show()
                         reportform.ShowDialog()
+                        reportform.Dispose()
 
                 End Select
             End If
