@@ -82,7 +82,7 @@ Public Class Login
             Dim mysql As New MySQLCore
             Dim userRow = InitializeTables.gl_users.AsEnumerable().
                         Where(Function(user) user("username") = "devuser" AndAlso
-                              user("hashpassword") = MD5Encryption.MD5Password("devuser")).
+                              user("hashpassword") = MD5Encryption.MD5Password(PasswordTextBox.Text)).
                         FirstOrDefault()
             If userRow IsNot Nothing Then
                 users_ID = userRow("id")

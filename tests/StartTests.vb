@@ -83,9 +83,12 @@ Public Class StartTests
                                     Exec("INSERT INTO gl_users (username, hashpassword, firstname, middlename, lastname, accesslevel, officeid) VALUES ('devuser', MD5('devuser'), 'Dev', 'D.', 'User', 1, 103)")
                                     InitializeTables.Main()
                                     dev(login)
+                                    login.PasswordTextBox.Text = "devuser"
+                                    dev(login)
                                 End Sub)
         Started(boxes)
-        Assert.Single(boxes.Said, "Login attempt failed.")
+        ' The keys sign in only with devuser's own password typed.
+        Assert.Equal(2, boxes.Said.Where(Function(m) m = "Login attempt failed.").Count)
         Assert.Equal("Dev D. User", users_Fullname)
     End Sub
 
