@@ -43,8 +43,6 @@ Public Class Login
             Case Else
                 logo = "templogo.png"
         End Select
-        LogoPictureBox.ImageLocation = My.Settings.Logo
-        AcctMain.Logo.ImageLocation = My.Settings.Logo
         If My.Settings.PasswordDb = "" Then
             With My.Settings
                 .Servername = "localhost"
@@ -61,6 +59,8 @@ Public Class Login
                 .Save()
             End With
         End If
+        LogoPictureBox.ImageLocation = My.Settings.Logo
+        AcctMain.Logo.ImageLocation = My.Settings.Logo
     End Sub
 
     ' The buttons are wired by Handles, not in Login_Load: Mono raises Load at each ShowDialog.
