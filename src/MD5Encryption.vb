@@ -4,8 +4,8 @@ Module MD5Encryption
     Public Function MD5Password(password As String) As String
 
         Dim md5Hasher As MD5 = MD5.Create()
-        'convert the received credentials into Byte array
-        Dim byteArray As Byte() = ASCIIEncoding.ASCII.GetBytes(password)
+        'convert the received credentials into Byte array (UTF-8, as MariaDB's MD5() reads them)
+        Dim byteArray As Byte() = Encoding.UTF8.GetBytes(password)
         'generate the hash value of the credentials
         Dim hashedArray As Byte() = md5Hasher.ComputeHash(byteArray)
         'convert the hashed value into string
