@@ -485,7 +485,7 @@ Public Class Obligation
 
             ' Columns come from the cached table, so the fresh query must return the same columns.
             Dim columnlist As List(Of String) = Get_DatatableColumns(pbo_obligation_query)
-            Fill_DataGrid_Rows(ObligationDG, OBQuery.CopyToDataTable, Nothing, columnlist.ToArray, True, Nothing)
+            Fill_DataGrid_Rows(ObligationDG, If(OBQuery.Any, OBQuery.CopyToDataTable, obligations.Clone), Nothing, columnlist.ToArray, True, Nothing)
             For Each row As DataGridViewRow In ObligationDG.Rows
                 row.Cells("officedesc").Value = (From data As DataRow In gl_offices
                                                 Where data("officeid") > 0 AndAlso data("officeid") = row.Cells("officeid").Value).FirstOrDefault()("officeaccronym")

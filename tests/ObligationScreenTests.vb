@@ -40,6 +40,11 @@ Public Class ObligationScreenTests
             Key(h.Item2.ScanFind, Keys.Escape)
             Assert.Equal(4, RowsOf(grid).Count)
             Assert.Equal("", h.Item2.ScanFind.Text)
+
+            ' A new year with no OBRs yet reloads to an empty list.
+            Exec("UPDATE pbo_obligation SET budgetyear = MAKEDATE(YEAR(NOW()) - 1, 1)")
+            Key(h.Item2.ScanFind, Keys.Escape)
+            Assert.Empty(RowsOf(grid))
         End Using
     End Sub
 
