@@ -114,7 +114,7 @@ Public Class Obligation
                                                                                 }
                                                       ' This is an exact status match. Rows with a blocked
                                                       ' status get their checkbox forced back to False.
-                                                      If colname = "chkbtn" AndAlso Not statuscond.Contains(ObligationDG.Rows(ObligationDG.CurrentRow.Index).Cells("status").Value.ToString) Then
+                                                      If colname = "chkbtn" AndAlso Not statuscond.Contains(ObligationDG.Rows(ee.RowIndex).Cells("status").Value.ToString) Then
 
                                                           Dim currentdocument As Boolean = Convert.ToBoolean(ObligationDG.Rows(ee.RowIndex).Cells("chkbtn").Value)
                                                           Dim obrRowID As Integer = Convert.ToInt32(ObligationDG.Rows(ee.RowIndex).Cells("id").Value)
@@ -130,7 +130,7 @@ Public Class Obligation
                                                           Dim obrnum As String = $"OBR {trans}"
                                                           If currentdocument Then
 
-                                                              If Not existing.Contains(obrnum) Then
+                                                              If Not existing.Split(","c).Select(Function(p) p.Trim()).Contains(obrnum) Then
                                                                   If String.IsNullOrWhiteSpace(existing) Then
                                                                       OBRLists.Text = obrnum
                                                                   Else
@@ -381,6 +381,7 @@ Public Class Obligation
             End If
         Next
         newForm.ShowDialog()
+        newForm.Dispose()
         ' The dialog leaves results in multiDV, keyed by grid id. Only those rows get a new
         ' voucher number and date.
         For Each row As DataGridViewRow In ObligationDG.Rows
@@ -450,6 +451,7 @@ Public Class Obligation
             updatedstatus = Nothing
             deactivateopaque.Show()
             newForm.ShowDialog()
+            newForm.Dispose()
             AcctMain.Activate()
             ' Read after the modal dialog returns. The voucher fields change only when both are
             ' non-empty.
