@@ -43,8 +43,6 @@ Public Class Login
             Case Else
                 logo = "templogo.png"
         End Select
-        LogoPictureBox.ImageLocation = My.Settings.Logo
-        AcctMain.Logo.ImageLocation = My.Settings.Logo
         If My.Settings.PasswordDb = "" Then
             With My.Settings
                 .Servername = "localhost"
@@ -61,6 +59,8 @@ Public Class Login
                 .Save()
             End With
         End If
+        LogoPictureBox.ImageLocation = My.Settings.Logo
+        AcctMain.Logo.ImageLocation = My.Settings.Logo
     End Sub
 
     ' The buttons are wired by Handles, not in Login_Load: Mono raises Load at each ShowDialog.
@@ -82,7 +82,7 @@ Public Class Login
             Dim mysql As New MySQLCore
             Dim userRow = InitializeTables.gl_users.AsEnumerable().
                         Where(Function(user) user("username") = "devuser" AndAlso
-                              user("hashpassword") = MD5Encryption.MD5Password("devuser")).
+                              user("hashpassword") = MD5Encryption.MD5Password(PasswordTextBox.Text)).
                         FirstOrDefault()
             If userRow IsNot Nothing Then
                 users_ID = userRow("id")
