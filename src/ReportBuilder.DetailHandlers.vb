@@ -1,7 +1,7 @@
 ''' <summary>
 ''' The members that the report's detail windows use: their grids, overlay and timer, their load
 ''' and fill handlers, and the row filters over the clicked report row. Most join the twins in
-''' ReportBuilder.6.vb, which GridClick fills with the clicked row's values (entries).
+''' ReportBuilder.RowFilters.vb, which GridClick fills with the clicked row's values (entries).
 ''' </summary>
 Partial Public Class ReportBuilder
     Inherits Form
