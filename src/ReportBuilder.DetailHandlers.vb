@@ -14,7 +14,7 @@ Partial Public Class ReportBuilder
     Private WithEvents savingsdgv As DataGridView
     Private bgfadeform As Opaque
     Private formloadtimer As Timer
-    Private entries As t
+    Private entries As EntryFilters
 
     ''' <summary>
     ''' Gives a detail grid its window's binding context as it joins the window, so that its bound
@@ -31,11 +31,11 @@ Partial Public Class ReportBuilder
     End Function
 
     Private Function OblRecordAllotment(data As DataRow) As Boolean
-        Return entries.hb(data)
+        Return entries.AccountEntry(data)
     End Function
 
     Private Function OblRecordProject(data As DataRow) As Boolean
-        Return entries.hc(data)
+        Return entries.ProgramEntry(data)
     End Function
 
     Private Function DisRecord(data As DataRow) As Boolean
@@ -43,55 +43,55 @@ Partial Public Class ReportBuilder
     End Function
 
     Private Function DisRecordAllotment(data As DataRow) As Boolean
-        Return entries.hb(data)
+        Return entries.AccountEntry(data)
     End Function
 
     Private Function DisRecordProject(data As DataRow) As Boolean
-        Return entries.hc(data)
+        Return entries.ProgramEntry(data)
     End Function
 
     Private Function AugTo(data As DataRow) As Boolean
-        Return entries.gz.hp(data)
+        Return entries.clickedRow.AugTargetLine(data)
     End Function
 
     Private Function AugFrom(data As DataRow) As Boolean
-        Return entries.gz.hs(data)
+        Return entries.clickedRow.AugSourceLine(data)
     End Function
 
     Private Function SupplementalRecordAllotment(data As DataRow) As Boolean
-        Return entries.gz.hv(data)
+        Return entries.clickedRow.SupplementalAllotment(data)
     End Function
 
     Private Function SupplementalRecordProject(data As DataRow) As Boolean
-        Return entries.gz.hw(data)
+        Return entries.clickedRow.SupplementalProject(data)
     End Function
 
     Private Function SavingsRecordAllotment(data As DataRow) As Boolean
-        Return entries.gz.hx(data)
+        Return entries.clickedRow.SavingsAllotment(data)
     End Function
 
     Private Function SavingsRecordProject(data As DataRow) As Boolean
-        Return entries.gz.hy(data)
+        Return entries.clickedRow.SavingsProject(data)
     End Function
 
     Private Sub FormLoad(sender As Object, e As EventArgs)
-        Call New v(Nothing) With {.hz = oblgrid}.ie(sender, e)
+        Call New ObligationWindow(Nothing) With {.grid = oblgrid}.ShowColumns(sender, e)
     End Sub
 
     Private Sub formloadtick(sender As Object, e As EventArgs)
-        Call New v(Nothing) With {.hz = oblgrid, .ia = formloadtimer}.ig(sender, e)
+        Call New ObligationWindow(Nothing) With {.grid = oblgrid, .timer = formloadtimer}.FillRows(sender, e)
     End Sub
 
     Private Sub FormLoad2(sender As Object, e As EventArgs)
-        Call New y(Nothing) With {.im = disgrid}.ip(sender, e)
+        Call New DisbursementWindow(Nothing) With {.grid = disgrid}.ShowColumns(sender, e)
     End Sub
 
     Private Sub formloadtick2(sender As Object, e As EventArgs)
-        Call New y(Nothing) With {.im = disgrid, .io = formloadtimer}.iq(sender, e)
+        Call New DisbursementWindow(Nothing) With {.grid = disgrid, .timer = formloadtimer}.FillRows(sender, e)
     End Sub
 
     Private Sub RefreshAfterForm(sender As Object, e As FormClosedEventArgs)
-        Call New v(Nothing) With {.ib = bgfadeform, .ic = entries}.ii()
+        Call New ObligationWindow(Nothing) With {.overlay = bgfadeform, .entries = entries}.CloseOverlay()
     End Sub
 
     Private Sub FormLoad3(sender As Object, e As EventArgs)
@@ -189,27 +189,27 @@ Partial Public Class ReportBuilder
         OfficeDG.Visible = FilterText.TextLength > 0 AndAlso OfficeDG.Rows.Count > 0
     End Sub
 
-    Partial Friend NotInheritable Class t
+    Partial Friend NotInheritable Class EntryFilters
         ''' <summary>An entry of an office, of the clicked row's budget year.</summary>
         Friend Function OfficeEntryOfYear(data As DataRow) As Boolean
-            Return data("officeid") > 0 AndAlso data("budgetyear") = gy
+            Return data("officeid") > 0 AndAlso data("budgetyear") = budgetyear
         End Function
 
         ''' <summary>An entry of an office of the sector picked in Sectors.</summary>
         Friend Function OfficeInSector(data As DataRow) As Boolean
-            Return InitializeTables.gl_offices.AsEnumerable().Any(Function(o) o("officeid") = data("officeid") AndAlso o("sectorid") = gz.sectorid)
+            Return InitializeTables.gl_offices.AsEnumerable().Any(Function(o) o("officeid") = data("officeid") AndAlso o("sectorid") = clickedRow.sectorid)
         End Function
     End Class
 
-    Partial Friend NotInheritable Class z
-        Friend Function it(data As DataRow) As Boolean
-            ' Compares against the hidden officeid cell of the row held in ir.
-            Return data("officeid") = ir.Cells("officeid").Value
+    Partial Friend NotInheritable Class DisbursementGridRow
+        Friend Function OfficeOfRow(data As DataRow) As Boolean
+            ' Compares against the hidden officeid cell of row.
+            Return data("officeid") = row.Cells("officeid").Value
         End Function
 
-        Friend Function iu(data As DataRow) As Boolean
+        Friend Function ObligationOfRow(data As DataRow) As Boolean
             ' Matches the obligation's id against the hidden obligationid cell of the same row.
-            Return data("id") = ir.Cells("obligationid").Value
+            Return data("id") = row.Cells("obligationid").Value
         End Function
     End Class
 End Class

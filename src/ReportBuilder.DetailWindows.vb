@@ -53,8 +53,8 @@ Partial Public Class ReportBuilder
                 transid = grid.Rows(e.RowIndex).Cells("transidprogram").Value
             End If
             ' The row filters and the detail windows' handlers read these values of the clicked row.
-            entries = New t With {.gy = year, .gz = New u(Nothing) With {.hd = acctid, .he = registryid, .hf = transid, .hg = filtervalue,
-                .hh = grid.Rows(e.RowIndex).Cells("approid").Value, .hi = accountcode, .hj = caption, .hk = Me, .sectorid = sectorid}}
+            entries = New EntryFilters With {.budgetyear = year, .clickedRow = New ClickedRow(Nothing) With {.acctid = acctid, .registryid = registryid, .transidprogram = transid, .officeid = filtervalue,
+                .approid = grid.Rows(e.RowIndex).Cells("approid").Value, .accountcode = accountcode, .caption = caption, .report = Me, .sectorid = sectorid}}
 
             ' Rows whose account code reads TOTAL open nothing, whichever column is clicked. A
             ' cell value of Nothing here throws and ends in the message box.

@@ -10,48 +10,48 @@ Imports System.Runtime.Remoting.Contexts
 Partial Public Class ReportBuilder
     Inherits Form
 
-    Partial Friend NotInheritable Class t
-        Public gy As Integer
-        Public gz As u
+    Partial Friend NotInheritable Class EntryFilters
+        Public budgetyear As Integer
+        Public clickedRow As ClickedRow
 
         ''' <summary>
-        ''' Row filter for entries. It matches acctid against gz.hd and scopes by filtertype to
-        ''' the sorted office or to registryid gz.he (for sectors, of the sector's offices). It is
-        ''' limited to budget year gy or to the date range.
+        ''' Row filter for entries. It matches acctid against clickedRow.acctid and scopes by filtertype
+        ''' to the sorted office or to clickedRow.registryid (for sectors, of the sector's offices). It
+        ''' is limited to budgetyear or to the date range.
         ''' </summary>
-        Friend Function hb(data As DataRow) As Boolean
-            Select Case gz.hk.filtertype
+        Friend Function AccountEntry(data As DataRow) As Boolean
+            Select Case clickedRow.report.filtertype
                 Case "OFFICE"
                     ' An empty DateFrom switches the filter from the date range to the budget
-                    ' year held in gy.
-                    If gz.hk.DateFrom.Text = "" Then
-                        Return data("officeid") = gz.hk.sortedOfficeID AndAlso data("acctid") = gz.hd AndAlso data("budgetyear") = gy
+                    ' year held in budgetyear.
+                    If clickedRow.report.DateFrom.Text = "" Then
+                        Return data("officeid") = clickedRow.report.sortedOfficeID AndAlso data("acctid") = clickedRow.acctid AndAlso data("budgetyear") = budgetyear
                     End If
                     ' Dates are compared as "yyyy-MM-dd" strings. The fixed-width, zero-padded
                     ' format makes string order match date order, and dropping the time makes
                     ' both ends inclusive. A logdate at 17:30 on the last day of the range
                     ' still matches.
-                    Return data("officeid") = gz.hk.sortedOfficeID AndAlso data("acctid") = gz.hd AndAlso
-                        CDate(data("logdate")).ToString("yyyy-MM-dd") >= gz.hk.datefromparam.Date.ToString("yyyy-MM-dd") AndAlso
-                        CDate(data("logdate")).ToString("yyyy-MM-dd") <= gz.hk.datetoparam.Date.ToString("yyyy-MM-dd")
+                    Return data("officeid") = clickedRow.report.sortedOfficeID AndAlso data("acctid") = clickedRow.acctid AndAlso
+                        CDate(data("logdate")).ToString("yyyy-MM-dd") >= clickedRow.report.datefromparam.Date.ToString("yyyy-MM-dd") AndAlso
+                        CDate(data("logdate")).ToString("yyyy-MM-dd") <= clickedRow.report.datetoparam.Date.ToString("yyyy-MM-dd")
                 Case "SECTORS"
-                    If gz.hk.DateFrom.Text = "" Then
+                    If clickedRow.report.DateFrom.Text = "" Then
                         ' IsDBNull is checked first so that AndAlso stops before a DBNull
                         ' value reaches the equality comparison.
-                        Return Not IsDBNull(data("registryid")) AndAlso data("registryid") = gz.he AndAlso data("acctid") = gz.hd AndAlso
-                            data("budgetyear") = gy AndAlso data("officeid") > 0 AndAlso OfficeInSector(data)
+                        Return Not IsDBNull(data("registryid")) AndAlso data("registryid") = clickedRow.registryid AndAlso data("acctid") = clickedRow.acctid AndAlso
+                            data("budgetyear") = budgetyear AndAlso data("officeid") > 0 AndAlso OfficeInSector(data)
                     End If
-                    Return Not IsDBNull(data("registryid")) AndAlso data("registryid") = gz.he AndAlso data("acctid") = gz.hd AndAlso
-                        CDate(data("logdate")).ToString("yyyy-MM-dd") >= gz.hk.datefromparam.ToString("yyyy-MM-dd") AndAlso
-                        CDate(data("logdate")).ToString("yyyy-MM-dd") <= gz.hk.datetoparam.ToString("yyyy-MM-dd") AndAlso
+                    Return Not IsDBNull(data("registryid")) AndAlso data("registryid") = clickedRow.registryid AndAlso data("acctid") = clickedRow.acctid AndAlso
+                        CDate(data("logdate")).ToString("yyyy-MM-dd") >= clickedRow.report.datefromparam.ToString("yyyy-MM-dd") AndAlso
+                        CDate(data("logdate")).ToString("yyyy-MM-dd") <= clickedRow.report.datetoparam.ToString("yyyy-MM-dd") AndAlso
                         data("officeid") > 0 AndAlso OfficeInSector(data)
                 Case "ALL"
-                    If gz.hk.DateFrom.Text = "" Then
-                        Return data("registryid") = gz.he AndAlso data("acctid") = gz.hd AndAlso data("budgetyear") = gy
+                    If clickedRow.report.DateFrom.Text = "" Then
+                        Return data("registryid") = clickedRow.registryid AndAlso data("acctid") = clickedRow.acctid AndAlso data("budgetyear") = budgetyear
                     End If
-                    Return data("registryid") = gz.he AndAlso data("acctid") = gz.hd AndAlso
-                        CDate(data("logdate")).ToString("yyyy-MM-dd") >= gz.hk.datefromparam.ToString("yyyy-MM-dd") AndAlso
-                        CDate(data("logdate")).ToString("yyyy-MM-dd") <= gz.hk.datetoparam.ToString("yyyy-MM-dd")
+                    Return data("registryid") = clickedRow.registryid AndAlso data("acctid") = clickedRow.acctid AndAlso
+                        CDate(data("logdate")).ToString("yyyy-MM-dd") >= clickedRow.report.datefromparam.ToString("yyyy-MM-dd") AndAlso
+                        CDate(data("logdate")).ToString("yyyy-MM-dd") <= clickedRow.report.datetoparam.ToString("yyyy-MM-dd")
                 ' An unrecognised filtertype matches no rows.
                 Case Else
                     Return False
@@ -59,242 +59,239 @@ Partial Public Class ReportBuilder
         End Function
 
         ''' <summary>
-        ''' Uses the same scoping as hb but matches transidprogram against gz.hf instead of
-        ''' acctid. Rows with a null transidprogram never match.
+        ''' Uses the same scoping as AccountEntry but matches transidprogram against
+        ''' clickedRow.transidprogram instead of acctid. Rows with a null transidprogram never match.
         ''' </summary>
-        Friend Function hc(data As DataRow) As Boolean
-            Select Case gz.hk.filtertype
+        Friend Function ProgramEntry(data As DataRow) As Boolean
+            Select Case clickedRow.report.filtertype
                 Case "OFFICE"
-                    If gz.hk.DateFrom.Text = "" Then
-                        Return data("officeid") = gz.hk.sortedOfficeID AndAlso Not IsDBNull(data("transidprogram")) AndAlso
-                            data("transidprogram") = gz.hf AndAlso data("budgetyear") = gy
+                    If clickedRow.report.DateFrom.Text = "" Then
+                        Return data("officeid") = clickedRow.report.sortedOfficeID AndAlso Not IsDBNull(data("transidprogram")) AndAlso
+                            data("transidprogram") = clickedRow.transidprogram AndAlso data("budgetyear") = budgetyear
                     End If
-                    Return data("officeid") = gz.hk.sortedOfficeID AndAlso Not IsDBNull(data("transidprogram")) AndAlso
-                        data("transidprogram") = gz.hf AndAlso
-                        CDate(data("logdate")).ToString("yyyy-MM-dd") >= gz.hk.datefromparam.Date.ToString("yyyy-MM-dd") AndAlso
-                        CDate(data("logdate")).ToString("yyyy-MM-dd") <= gz.hk.datetoparam.Date.ToString("yyyy-MM-dd")
+                    Return data("officeid") = clickedRow.report.sortedOfficeID AndAlso Not IsDBNull(data("transidprogram")) AndAlso
+                        data("transidprogram") = clickedRow.transidprogram AndAlso
+                        CDate(data("logdate")).ToString("yyyy-MM-dd") >= clickedRow.report.datefromparam.Date.ToString("yyyy-MM-dd") AndAlso
+                        CDate(data("logdate")).ToString("yyyy-MM-dd") <= clickedRow.report.datetoparam.Date.ToString("yyyy-MM-dd")
                 Case "SECTORS"
-                    If gz.hk.DateFrom.Text = "" Then
-                        Return Not IsDBNull(data("registryid")) AndAlso data("registryid") = gz.he AndAlso
-                            Not IsDBNull(data("transidprogram")) AndAlso data("transidprogram") = gz.hf AndAlso
-                            data("budgetyear") = gy AndAlso data("officeid") > 0 AndAlso OfficeInSector(data)
+                    If clickedRow.report.DateFrom.Text = "" Then
+                        Return Not IsDBNull(data("registryid")) AndAlso data("registryid") = clickedRow.registryid AndAlso
+                            Not IsDBNull(data("transidprogram")) AndAlso data("transidprogram") = clickedRow.transidprogram AndAlso
+                            data("budgetyear") = budgetyear AndAlso data("officeid") > 0 AndAlso OfficeInSector(data)
                     End If
-                    Return Not IsDBNull(data("registryid")) AndAlso data("registryid") = gz.he AndAlso
-                        Not IsDBNull(data("transidprogram")) AndAlso data("transidprogram") = gz.hf AndAlso
-                        CDate(data("logdate")).ToString("yyyy-MM-dd") >= gz.hk.datefromparam.ToString("yyyy-MM-dd") AndAlso
-                        CDate(data("logdate")).ToString("yyyy-MM-dd") <= gz.hk.datetoparam.ToString("yyyy-MM-dd") AndAlso
+                    Return Not IsDBNull(data("registryid")) AndAlso data("registryid") = clickedRow.registryid AndAlso
+                        Not IsDBNull(data("transidprogram")) AndAlso data("transidprogram") = clickedRow.transidprogram AndAlso
+                        CDate(data("logdate")).ToString("yyyy-MM-dd") >= clickedRow.report.datefromparam.ToString("yyyy-MM-dd") AndAlso
+                        CDate(data("logdate")).ToString("yyyy-MM-dd") <= clickedRow.report.datetoparam.ToString("yyyy-MM-dd") AndAlso
                         data("officeid") > 0 AndAlso OfficeInSector(data)
                 Case "ALL"
-                    If gz.hk.DateFrom.Text = "" Then
-                        Return data("registryid") = gz.he AndAlso Not IsDBNull(data("transidprogram")) AndAlso
-                            data("transidprogram") = gz.hf AndAlso data("budgetyear") = gy
+                    If clickedRow.report.DateFrom.Text = "" Then
+                        Return data("registryid") = clickedRow.registryid AndAlso Not IsDBNull(data("transidprogram")) AndAlso
+                            data("transidprogram") = clickedRow.transidprogram AndAlso data("budgetyear") = budgetyear
                     End If
-                    Return data("registryid") = gz.he AndAlso Not IsDBNull(data("transidprogram")) AndAlso
-                        data("transidprogram") = gz.hf AndAlso
-                        CDate(data("logdate")).ToString("yyyy-MM-dd") >= gz.hk.datefromparam.ToString("yyyy-MM-dd") AndAlso
-                        CDate(data("logdate")).ToString("yyyy-MM-dd") <= gz.hk.datetoparam.ToString("yyyy-MM-dd")
+                    Return data("registryid") = clickedRow.registryid AndAlso Not IsDBNull(data("transidprogram")) AndAlso
+                        data("transidprogram") = clickedRow.transidprogram AndAlso
+                        CDate(data("logdate")).ToString("yyyy-MM-dd") >= clickedRow.report.datefromparam.ToString("yyyy-MM-dd") AndAlso
+                        CDate(data("logdate")).ToString("yyyy-MM-dd") <= clickedRow.report.datetoparam.ToString("yyyy-MM-dd")
                 Case Else
                     Return False
             End Select
         End Function
     End Class
 
-    Friend NotInheritable Class u
-        Public hd As Integer
-        Public he As Object
-        Public hf As Integer
-        Public hg As Object
-        Public hh As Integer
-        Public hi As DataGridViewCell
-        Public hj As Object
-        Public hk As ReportBuilder
-        Public hl As Func(Of DataRow, Boolean)
-        Public hm As Func(Of DataRow, Boolean)
-        Public hn As Func(Of DataRow, Boolean)
-        Public ho As Func(Of DataRow, Boolean)
+    Friend NotInheritable Class ClickedRow
+        Public acctid As Integer
+        Public registryid As Object
+        Public transidprogram As Integer
+        Public officeid As Object
+        Public approid As Integer
+        Public accountcode As DataGridViewCell
+        Public caption As Object
+        Public report As ReportBuilder
         ''' <summary>The sector picked in Sectors, when the report is filtered by sectors.</summary>
         Public sectorid As Integer
 
         ''' <summary>
-        ''' Only hd through hj are copied from the previous instance. hk and the four delegates
-        ''' start as Nothing and must be assigned again.
+        ''' Only acctid through caption are copied from the previous instance. report starts as
+        ''' Nothing and must be assigned again.
         ''' </summary>
-        Public Sub New(previous As u)
+        Public Sub New(previous As ClickedRow)
             If previous IsNot Nothing Then
-                hd = previous.hd
-                he = previous.he
-                hf = previous.hf
-                hg = previous.hg
-                hh = previous.hh
-                hi = previous.hi
-                hj = previous.hj
+                acctid = previous.acctid
+                registryid = previous.registryid
+                transidprogram = previous.transidprogram
+                officeid = previous.officeid
+                approid = previous.approid
+                accountcode = previous.accountcode
+                caption = previous.caption
             End If
         End Sub
 
-        Friend Function hp(row As DataRow) As Boolean
-            ' The date range is inclusive and compared as date-only strings, as in hb. The
-            ' inner And evaluates both bounds, while the outer AndAlso still stops at the
-            ' first failing id test.
-            Return row("officeid") = hg AndAlso row("detailid") = hh AndAlso row("accountid") = hd AndAlso
-                (CDate(row("logdate")).ToString("yyyy-MM-dd") >= hk.datefromparam.ToString("yyyy-MM-dd") And
-                 CDate(row("logdate")).ToString("yyyy-MM-dd") <= hk.datetoparam.ToString("yyyy-MM-dd"))
+        Friend Function AugTargetLine(row As DataRow) As Boolean
+            ' The date range is inclusive and compared as date-only strings, as in
+            ' AccountEntry. The inner And evaluates both bounds, while the outer AndAlso still
+            ' stops at the first failing id test.
+            Return row("officeid") = officeid AndAlso row("detailid") = approid AndAlso row("accountid") = acctid AndAlso
+                (CDate(row("logdate")).ToString("yyyy-MM-dd") >= report.datefromparam.ToString("yyyy-MM-dd") And
+                 CDate(row("logdate")).ToString("yyyy-MM-dd") <= report.datetoparam.ToString("yyyy-MM-dd"))
         End Function
 
-        Friend Function hs(row As DataRow) As Boolean
-            Return row("officeid") = hg AndAlso row("detailid") = hh AndAlso row("accountid") = hd AndAlso
-                (CDate(row("logdate")).ToString("yyyy-MM-dd") >= hk.datefromparam.ToString("yyyy-MM-dd") And
-                 CDate(row("logdate")).ToString("yyyy-MM-dd") <= hk.datetoparam.ToString("yyyy-MM-dd"))
+        Friend Function AugSourceLine(row As DataRow) As Boolean
+            Return row("officeid") = officeid AndAlso row("detailid") = approid AndAlso row("accountid") = acctid AndAlso
+                (CDate(row("logdate")).ToString("yyyy-MM-dd") >= report.datefromparam.ToString("yyyy-MM-dd") And
+                 CDate(row("logdate")).ToString("yyyy-MM-dd") <= report.datetoparam.ToString("yyyy-MM-dd"))
         End Function
 
-        Friend Function hv(data As DataRow) As Boolean
-            Return Not IsDBNull(data("officeid")) AndAlso data("officeid") = hg AndAlso data("approid") = hh
+        Friend Function SupplementalAllotment(data As DataRow) As Boolean
+            Return Not IsDBNull(data("officeid")) AndAlso data("officeid") = officeid AndAlso data("approid") = approid
         End Function
 
-        Friend Function hw(data As DataRow) As Boolean
-            ' aipcode is compared with the text of cell hi. Only rows with accounttypeid 2 and
-            ' status "APPROVED" pass.
-            Return data("accounttypeid") = 2 AndAlso data("officeid") = hg AndAlso Not IsDBNull(data("aipcode")) AndAlso
-                data("aipcode") = hi.Value.ToString() AndAlso data("ppas") = hj AndAlso data("status") = "APPROVED"
+        Friend Function SupplementalProject(data As DataRow) As Boolean
+            ' aipcode is compared with the text of cell accountcode. Only rows with
+            ' accounttypeid 2 and status "APPROVED" pass.
+            Return data("accounttypeid") = 2 AndAlso data("officeid") = officeid AndAlso Not IsDBNull(data("aipcode")) AndAlso
+                data("aipcode") = accountcode.Value.ToString() AndAlso data("ppas") = caption AndAlso data("status") = "APPROVED"
         End Function
 
-        Friend Function hx(data As DataRow) As Boolean
+        Friend Function SavingsAllotment(data As DataRow) As Boolean
             ' officeid and approid are both null-checked before comparing, so rows missing
             ' either one never match.
             Return Not IsDBNull(data("officeid")) AndAlso Not IsDBNull(data("approid")) AndAlso
-                data("officeid") = hg AndAlso data("approid") = hh
+                data("officeid") = officeid AndAlso data("approid") = approid
         End Function
 
-        Friend Function hy(data As DataRow) As Boolean
-            Return data("accounttypeid") = 2 AndAlso data("officeid") = hg AndAlso Not IsDBNull(data("aipcode")) AndAlso
-                data("aipcode") = hi.Value.ToString() AndAlso data("ppas") = hj AndAlso data("status") = "APPROVED"
+        Friend Function SavingsProject(data As DataRow) As Boolean
+            Return data("accounttypeid") = 2 AndAlso data("officeid") = officeid AndAlso Not IsDBNull(data("aipcode")) AndAlso
+                data("aipcode") = accountcode.Value.ToString() AndAlso data("ppas") = caption AndAlso data("status") = "APPROVED"
         End Function
     End Class
 
-    Friend NotInheritable Class v
-        Public hz As DataGridView
-        Public ia As Timer
-        Public ib As Opaque
-        Public ic As t
+    Friend NotInheritable Class ObligationWindow
+        Public grid As DataGridView
+        Public timer As Timer
+        Public overlay As Opaque
+        Public entries As EntryFilters
 
         ''' <summary>
-        ''' hz, ia and ib are copied, but ic is not carried over.
+        ''' grid, timer and overlay are copied, but entries is not carried over.
         ''' </summary>
-        Public Sub New(previous As v)
+        Public Sub New(previous As ObligationWindow)
             If previous IsNot Nothing Then
-                hz = previous.hz
-                ia = previous.ia
-                ib = previous.ib
+                grid = previous.grid
+                timer = previous.timer
+                overlay = previous.overlay
             End If
         End Sub
 
-        Friend Sub ie(ss As Object, ee As EventArgs)
-            ' Hiding a column keeps its cell values, so ig can still read officeid and
+        Friend Sub ShowColumns(ss As Object, ee As EventArgs)
+            ' Hiding a column keeps its cell values, so FillRows can still read officeid and
             ' obligationid from the hidden cells.
             Dim hiddenColumns As New List(Of String) From {"id", "obligationid", "transid", "userid", "allotmentid", "acctid", "registryid", "budgetyear", "transidprogram", "officeid", "accountdetails", "dvamount", "audited", "balance"}
-            CustomSubs.Datagrid_HideColumn(hz, hiddenColumns.ToArray())
+            CustomSubs.Datagrid_HideColumn(grid, hiddenColumns.ToArray())
             Dim columnHeaders As New Dictionary(Of String, String) From {{"amount", "AMOUNT"}, {"status", "STATUS"}, {"logdate", "DATE OF ENTRY"}}
-            CustomSubs.Datagrid_RenameColumn(hz, columnHeaders)
+            CustomSubs.Datagrid_RenameColumn(grid, columnHeaders)
         End Sub
 
-        Friend Sub ig(ss As Object, ee As EventArgs)
-            Dim rowScope As w = Nothing
-            If hz.Rows.Count > 0 Then
-                For Each currentRow As DataGridViewRow In hz.Rows
-                    ' A fresh w per row gives each predicate its own row reference for the
+        Friend Sub FillRows(ss As Object, ee As EventArgs)
+            Dim rowScope As ObligationGridRow = Nothing
+            If grid.Rows.Count > 0 Then
+                For Each currentRow As DataGridViewRow In grid.Rows
+                    ' A fresh ObligationGridRow per row gives each predicate its own row reference for the
                     ' lookups that follow.
-                    rowScope = New w(rowScope)
-                    rowScope.ij = currentRow
-                    Dim offices As EnumerableRowCollection(Of DataRow) = InitializeTables.gl_offices.AsEnumerable().Where(New Func(Of DataRow, Boolean)(AddressOf rowScope.ik))
+                    rowScope = New ObligationGridRow(rowScope)
+                    rowScope.row = currentRow
+                    Dim offices As EnumerableRowCollection(Of DataRow) = InitializeTables.gl_offices.AsEnumerable().Where(AddressOf rowScope.OfficeOfRow)
                     ' Only the first matching office's acronym is used. With no match,
                     ' classification keeps its current value.
-                    If offices.Any() Then rowScope.ij.Cells("classification").Value = offices.CopyToDataTable().Rows(0)("officeaccronym")
+                    If offices.Any() Then rowScope.row.Cells("classification").Value = offices.CopyToDataTable().Rows(0)("officeaccronym")
                     ' FirstOrDefault yields Nothing when no obligation has this id, which
                     ' leaves payee and obrnumber untouched.
-                    Dim obligation As DataRow = InitializeTables.pbo_obligation.AsEnumerable().Where(New Func(Of DataRow, Boolean)(AddressOf rowScope.il)).FirstOrDefault()
+                    Dim obligation As DataRow = InitializeTables.pbo_obligation.AsEnumerable().Where(AddressOf rowScope.ObligationOfRow).FirstOrDefault()
                     If obligation IsNot Nothing Then
-                        rowScope.ij.Cells("payee").Value = obligation("payee")
-                        rowScope.ij.Cells("obrnumber").Value = obligation("obrnumber")
+                        rowScope.row.Cells("payee").Value = obligation("payee")
+                        rowScope.row.Cells("obrnumber").Value = obligation("obrnumber")
                     End If
                 Next
-                ' ia is switched off only once the grid has rows. With an empty grid it stays
-                ' enabled and the fill is attempted again.
-                ia.Enabled = False
+                ' The timer is switched off only once the grid has rows. With an empty grid it
+                ' stays enabled and the fill is attempted again.
+                timer.Enabled = False
             End If
         End Sub
 
-        Friend Sub ii()
+        Friend Sub CloseOverlay()
             ' The Opaque overlay is disposed before the report form is brought back to the
             ' front.
-            ib.Dispose()
-            ic.gz.hk.Activate()
+            overlay.Dispose()
+            entries.clickedRow.report.Activate()
         End Sub
     End Class
 
-    Friend NotInheritable Class w
-        Public ij As DataGridViewRow
+    Friend NotInheritable Class ObligationGridRow
+        Public row As DataGridViewRow
 
-        Public Sub New(previous As w)
-            If previous IsNot Nothing Then ij = previous.ij
+        Public Sub New(previous As ObligationGridRow)
+            If previous IsNot Nothing Then row = previous.row
         End Sub
 
-        Friend Function ik(data As DataRow) As Boolean
-            ' Compares against the hidden officeid cell of the row held in ij.
-            Return data("officeid") = ij.Cells("officeid").Value
+        Friend Function OfficeOfRow(data As DataRow) As Boolean
+            ' Compares against the hidden officeid cell of row.
+            Return data("officeid") = row.Cells("officeid").Value
         End Function
 
-        Friend Function il(data As DataRow) As Boolean
+        Friend Function ObligationOfRow(data As DataRow) As Boolean
             ' Matches the obligation's id against the hidden obligationid cell of the same
             ' row.
-            Return data("id") = ij.Cells("obligationid").Value
+            Return data("id") = row.Cells("obligationid").Value
         End Function
     End Class
 
-    Friend NotInheritable Class y
-        Public im As DataGridView
-        Public io As Timer
+    Friend NotInheritable Class DisbursementWindow
+        Public grid As DataGridView
+        Public timer As Timer
 
-        Public Sub New(previous As y)
+        Public Sub New(previous As DisbursementWindow)
             If previous IsNot Nothing Then
-                im = previous.im
-                io = previous.io
+                grid = previous.grid
+                timer = previous.timer
             End If
         End Sub
 
-        Friend Sub ip(ss As Object, ee As EventArgs)
-            ' Unlike ie, this keeps budgetyear and accountdetails visible and renames them
-            ' below.
+        Friend Sub ShowColumns(ss As Object, ee As EventArgs)
+            ' Unlike ObligationWindow.ShowColumns, this keeps budgetyear and accountdetails
+            ' visible and renames them below.
             Dim hiddenColumns As New List(Of String) From {"id", "obligationid", "transid", "userid", "allotmentid", "acctid", "registryid", "transidprogram", "officeid", "dvamount", "audited", "balance"}
-            CustomSubs.Datagrid_HideColumn(im, hiddenColumns.ToArray())
+            CustomSubs.Datagrid_HideColumn(grid, hiddenColumns.ToArray())
             Dim columnHeaders As New Dictionary(Of String, String) From {{"budgetyear", "BUDGETYEAR"}, {"accountdetails", "ACCOUNTS"}, {"amount", "AMOUNT"}, {"dvamount", "DV AMOUNT"}, {"status", "STATUS"}, {"logdate", "DATE OF ENTRY"}}
-            CustomSubs.Datagrid_RenameColumn(im, columnHeaders)
+            CustomSubs.Datagrid_RenameColumn(grid, columnHeaders)
         End Sub
 
-        Friend Sub iq(ss As Object, ee As EventArgs)
-            Dim rowScope As z = Nothing
-            If im.Rows.Count > 0 Then
-                For Each currentRow As DataGridViewRow In im.Rows
-                    rowScope = New z(rowScope)
-                    rowScope.ir = currentRow
-                    Dim offices As EnumerableRowCollection(Of DataRow) = InitializeTables.gl_offices.AsEnumerable().Where(New Func(Of DataRow, Boolean)(AddressOf rowScope.it))
-                    ' Uses officedescription, where ig uses officeaccronym.
-                    If offices.Any() Then rowScope.ir.Cells("classification").Value = offices.CopyToDataTable().Rows(0)("officedescription")
-                    Dim obligation As DataRow = InitializeTables.pbo_obligation.AsEnumerable().Where(New Func(Of DataRow, Boolean)(AddressOf rowScope.iu)).FirstOrDefault()
+        Friend Sub FillRows(ss As Object, ee As EventArgs)
+            Dim rowScope As DisbursementGridRow = Nothing
+            If grid.Rows.Count > 0 Then
+                For Each currentRow As DataGridViewRow In grid.Rows
+                    rowScope = New DisbursementGridRow(rowScope)
+                    rowScope.row = currentRow
+                    Dim offices As EnumerableRowCollection(Of DataRow) = InitializeTables.gl_offices.AsEnumerable().Where(AddressOf rowScope.OfficeOfRow)
+                    ' Uses officedescription, where ObligationWindow.FillRows uses officeaccronym.
+                    If offices.Any() Then rowScope.row.Cells("classification").Value = offices.CopyToDataTable().Rows(0)("officedescription")
+                    Dim obligation As DataRow = InitializeTables.pbo_obligation.AsEnumerable().Where(AddressOf rowScope.ObligationOfRow).FirstOrDefault()
                     If obligation IsNot Nothing Then
-                        rowScope.ir.Cells("payee").Value = obligation("payee")
-                        rowScope.ir.Cells("obrnumber").Value = obligation("obrnumber")
+                        rowScope.row.Cells("payee").Value = obligation("payee")
+                        rowScope.row.Cells("obrnumber").Value = obligation("obrnumber")
                     End If
                 Next
-                ' Follows the same rule as ig: io is disabled only once the grid has rows.
-                io.Enabled = False
+                ' Follows the same rule as ObligationWindow.FillRows: the timer is disabled only
+                ' once the grid has rows.
+                timer.Enabled = False
             End If
         End Sub
     End Class
 
-    Partial Friend NotInheritable Class z
-        Public ir As DataGridViewRow
+    Partial Friend NotInheritable Class DisbursementGridRow
+        Public row As DataGridViewRow
 
-        Public Sub New(previous As z)
-            If previous IsNot Nothing Then ir = previous.ir
+        Public Sub New(previous As DisbursementGridRow)
+            If previous IsNot Nothing Then row = previous.row
         End Sub
     End Class
 End Class
