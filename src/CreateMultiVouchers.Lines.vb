@@ -39,14 +39,14 @@ Partial Public Class CreateMultiVouchers
         Datagrid_HideColumn(TransactVoucherDG, ColumnsToHide.ToArray())
         Datagrid_WidthColumn(TransactVoucherDG, ColumnsToResize)
 
-        Dim Forms As New List(Of String)
+        Dim obrTexts As New List(Of String)
 
         For Each OBR In Obligation.obrID
-            Forms.Add(OBR.Value.Text)
+            obrTexts.Add(OBR.Value.Text)
             obrids.Add(OBR.Key)
             ' Rewritten on every pass; after the loop it lists all selected OBR texts, joined by
             ' ", ".
-            VoucherNote.Text = String.Join(", ", Forms.ToArray())
+            VoucherNote.Text = String.Join(", ", obrTexts.ToArray())
 
             ' An OBR with no lines gives Nothing, as CopyToDataTable throws on no rows.
             Dim ObrRows = pbo_obligationqueue.AsEnumerable.Where(Function(a) a("obrnumber").ToString = OBR.Value.Text.Substring(4))
@@ -114,8 +114,8 @@ Partial Public Class CreateMultiVouchers
         Next
 
 
-        Dim BunifuCustom As New List(Of String) From {"amount", "dvamount", "disbursement", "balance"}
-        AddHandler TransactVoucherDG.CellFormatting, Datagrid_TwoDecimalFormat(TransactVoucherDG, BunifuCustom, False, False, True)
+        Dim amountColumns As New List(Of String) From {"amount", "dvamount", "disbursement", "balance"}
+        AddHandler TransactVoucherDG.CellFormatting, Datagrid_TwoDecimalFormat(TransactVoucherDG, amountColumns, False, False, True)
 
         AddHandler TransactVoucherDG.EditingControlShowing, AddressOf Voucher_EditingControlShowing
 
@@ -124,15 +124,15 @@ Partial Public Class CreateMultiVouchers
     End Sub
 
     Private Sub Voucher_EditingControlShowing(s As Object, e As DataGridViewEditingControlShowingEventArgs)
-        Dim TextBox = TryCast(e.Control, TextBox)
-        If TextBox IsNot Nothing Then
+        Dim txt = TryCast(e.Control, TextBox)
+        If txt IsNot Nothing Then
             ' The grid reuses the same editing TextBox across edits, so handlers are removed
             ' before being added again; without this, each edit would attach another copy and
             ' every key would be handled several times.
-            RemoveHandler TextBox.PreviewKeyDown, AddressOf VoucherPreviewKeyDown
-            RemoveHandler TextBox.KeyPress, AddressOf Voucher_KeyPress
-            AddHandler TextBox.PreviewKeyDown, AddressOf VoucherPreviewKeyDown
-            AddHandler TextBox.KeyPress, AddressOf Voucher_KeyPress
+            RemoveHandler txt.PreviewKeyDown, AddressOf VoucherPreviewKeyDown
+            RemoveHandler txt.KeyPress, AddressOf Voucher_KeyPress
+            AddHandler txt.PreviewKeyDown, AddressOf VoucherPreviewKeyDown
+            AddHandler txt.KeyPress, AddressOf Voucher_KeyPress
         End If
     End Sub
     Private Sub Voucher_KeyPress(sender As Object, e As KeyPressEventArgs)
@@ -203,12 +203,12 @@ Partial Public Class CreateMultiVouchers
             ' row appended after it would be read as the totals.
             Dim SummarizeRow As DataGridViewRow = TransactVoucherDG.Rows(TransactVoucherDG.Rows.Count - 1)
             Dim Totaldisbursement As Double = Replace(Datagrid_SummarizeTotal(TransactVoucherDG, "disbursement"), ",", "")
-            Dim totaldisbursement2 As Double = Replace(SummarizeRow.Cells("disbursement").Value, ",", "")
+            Dim storedDisbursement As Double = Replace(SummarizeRow.Cells("disbursement").Value, ",", "")
             ' The summary cell still holds the previous total, so this difference is the column
             ' sum less that stored value. Example: summed 1,500.00, stored 500.00, difference
             ' 1,000.00; with an amount total of 5,000.00 and 500.00 taken by earlier vouchers
             ' (dvamount), the summary balance becomes 3,500.00.
-            Dim disbursementdifference As Double = Totaldisbursement - totaldisbursement2
+            Dim disbursementdifference As Double = Totaldisbursement - storedDisbursement
 
             Dim TotalAmount As Double = Replace(SummarizeRow.Cells("amount").Value, ",", "")
             Dim Totalbalance As Double = TotalAmount - Replace(Datagrid_SummarizeTotal(TransactVoucherDG, "dvamount"), ",", "") - disbursementdifference
@@ -255,7 +255,7 @@ Partial Public Class CreateMultiVouchers
 
         ObligationDG.DataSource = Data
 
-        Dim uniqueAcctIDs As New List(Of Integer)()
+        Dim acctIDs As New List(Of Integer)()
 
 
         For Each row As DataGridViewRow In ObligationDG.Rows
@@ -263,7 +263,7 @@ Partial Public Class CreateMultiVouchers
             If Not IsDBNull(row.Cells("acctid").Value) Then
                 ' Duplicates can occur, but this list is only used with Contains, so repeats do
                 ' not matter.
-                uniqueAcctIDs.Add(row.Cells("acctid").Value) ' Add acctid to the list
+                acctIDs.Add(row.Cells("acctid").Value) ' Add acctid to the list
             End If
         Next
         Datagrid_HideColumn(ObligationDG, hidecolumn2.ToArray())
@@ -301,8 +301,8 @@ Partial Public Class CreateMultiVouchers
         'Apply SAOB data
         If SAOBdata IsNot Nothing Then
             For Each row As DataRow In SAOBdata.Rows
-                ' Skip the "TOTAL" row and check if the AcctID exists in the uniqueAcctIDs list
-                If row("ACCOUNT CODE") <> "TOTAL" AndAlso uniqueAcctIDs.Contains(row("acctid")) Then
+                ' Skip the "TOTAL" row and check if the AcctID exists in the acctIDs list
+                If row("ACCOUNT CODE") <> "TOTAL" AndAlso acctIDs.Contains(row("acctid")) Then
                     For Each row2 As DataGridViewRow In ObligationDG.Rows
                         If row2.Cells("acctid").Value = row("acctid") Then
                             ' The BUDGET BALANCE column is overwritten with the report's allotment
@@ -325,10 +325,10 @@ Partial Public Class CreateMultiVouchers
         End If
 
 
-        Dim BunifuCustom As New List(Of String) From {"amount", "dvamount", "balance"}
+        Dim amountColumns As New List(Of String) From {"amount", "dvamount", "balance"}
         ' The last click's formatter is removed first, so each click leaves one.
         RemoveHandler ObligationDG.CellFormatting, ObligationFormat
-        ObligationFormat = Datagrid_TwoDecimalFormat(ObligationDG, BunifuCustom, False, False, True)
+        ObligationFormat = Datagrid_TwoDecimalFormat(ObligationDG, amountColumns, False, False, True)
         AddHandler ObligationDG.CellFormatting, ObligationFormat
 
     End Sub

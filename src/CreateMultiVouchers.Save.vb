@@ -16,8 +16,8 @@ Partial Public Class CreateMultiVouchers
         openBlackForm.Show()
 
         Try
-            ' errorCount is set by DVDate_TextChanged, and while it is True nothing is saved.
-            If errorCount = True Then
+            ' dateError is set by DVDate_TextChanged, and while it is True nothing is saved.
+            If dateError = True Then
                 MsgBox("You have errors to fix on date.")
                 openBlackForm.Dispose()
             Else
@@ -50,18 +50,17 @@ Partial Public Class CreateMultiVouchers
 
                     'Dictionary method of adding data to MySql
                     ' **************************************************************** INSERTING TO MYSQL DATABASE ***************************************************************
-                    Dim dv As DataGridView = TransactVoucherDG
                     ' Collects each obligation id once, in grid order. Rows with ids 5, 5 and 7 give
                     ' "5,7" in the header's obrmultivoucherid.
-                    Dim arr As New List(Of String)
+                    Dim obligationIds As New List(Of String)
                     For Each row As DataGridViewRow In TransactVoucherDG.Rows
                         ' The last grid row is skipped here and in every later loop, so it never
                         ' reaches the database.
-                        If row.Index = dv.Rows.Count - 1 Then
+                        If row.Index = TransactVoucherDG.Rows.Count - 1 Then
                         Else
-                            If arr.Contains(row.Cells("obligationid").Value) Then
+                            If obligationIds.Contains(row.Cells("obligationid").Value) Then
                             Else
-                                arr.Add(row.Cells("obligationid").Value)
+                                obligationIds.Add(row.Cells("obligationid").Value)
                             End If
                         End If
                     Next
@@ -75,7 +74,7 @@ Partial Public Class CreateMultiVouchers
                     Dim insertValueStr As New Dictionary(Of String, Object) From
                         {
                             {"obligationid", 0},
-                            {"obrmultivoucherid", String.Join(",", arr)},
+                            {"obrmultivoucherid", String.Join(",", obligationIds)},
                             {"userid", GlobalVariables.users_ID},
                             {"officeid", 0},
                             {"registryid", 0},
@@ -101,7 +100,7 @@ Partial Public Class CreateMultiVouchers
                     ' the header insert and ReturnLastID.
                     For Each row As DataGridViewRow In TransactVoucherDG.Rows
                         Dim OBRQID = row.Cells("id").Value
-                        If row.Index = dv.Rows.Count - 1 Then
+                        If row.Index = TransactVoucherDG.Rows.Count - 1 Then
                         ElseIf row.Cells("id").Value > 0 AndAlso Not IsDBNull(row.Cells("disbursement").Value) AndAlso row.Cells("disbursement").Value > 0 Then
                             Dim Acct_Type_ID As Integer
                             ' Account type is 1 when the row has no program transaction id and 2 when
@@ -172,7 +171,7 @@ Partial Public Class CreateMultiVouchers
                         End If
                     Next
                     '*********************************************************ITERATION DV FOR SAVING IN OBLIGATION*********************************************************************************************
-                    Dim obrid = From row As DataGridViewRow In TransactVoucherDG.Rows
+                    Dim obligationTotals = From row As DataGridViewRow In TransactVoucherDG.Rows
                                 Where row.Index < TransactVoucherDG.Rows.Count - 1
                                 Group By OBR = row.Cells("obrnumber").Value.ToString() Into g = Group
                                 Select New With {
@@ -187,7 +186,7 @@ Partial Public Class CreateMultiVouchers
                     ' For each obligation number, the new audited amount is the stored auditedamount
                     ' plus the group's total disbursement. For example, 1000 stored and rows of 200
                     ' and 300 give 1500.
-                    For Each item In obrid
+                    For Each item In obligationTotals
                         Dim wherestr As String = String.Format("WHERE obligationid = {0}", item.OBRID)
                         Dim tableselect As DataTable = MySQLCore.MySql_SelectString("*", "pbo_obligation", Nothing, wherestr, Nothing, Nothing, 0)
                         Dim AMOUNT2 As String = tableselect.AsEnumerable().Where(Function(r) r("id") = item.OBRID).FirstOrDefault()("auditedamount").ToString()
@@ -236,7 +235,7 @@ Partial Public Class CreateMultiVouchers
     ''' </summary>
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
 
-        Dim obrid = From row As DataGridViewRow In TransactVoucherDG.Rows
+        Dim obligationTotals = From row As DataGridViewRow In TransactVoucherDG.Rows
                     Where row.Index < TransactVoucherDG.Rows.Count - 1
                     Group By OBR = row.Cells("obrnumber").Value.ToString() Into g = Group
                     Select New With {
@@ -247,14 +246,14 @@ Partial Public Class CreateMultiVouchers
             .OBRID = g.First().Cells("obligationid").Value
             }
 
-        For Each item In obrid
+        For Each item In obligationTotals
 
             Console.WriteLine($"{item.OBRID} | {item.OBRNo} | {item.TotalAmount} | {item.TotalDisbursement} | {item.TotalBalance}")
         Next
     End Sub
 
     ''' <summary>
-    ''' Checks the month and day typed in DVDate against the server year and sets errorCount, which
+    ''' Checks the month and day typed in DVDate against the server year and sets dateError, which
     ''' SaveBtn_Click reads.
     ''' </summary>
     Private Sub DVDate_TextChanged() Handles DVDate.TextChanged
@@ -271,7 +270,7 @@ Partial Public Class CreateMultiVouchers
         ) Then
             DVDateLabel.BackColor = Color.FromArgb(7, 140, 65)
             DVDateLabel.Text = "DV DATE"
-            errorCount = False
+            dateError = False
 
             ' On a valid date, editing jumps to the first row's disbursement cell, which needs at
             ' least one grid row.
@@ -280,7 +279,7 @@ Partial Public Class CreateMultiVouchers
         Else
             DVDateLabel.BackColor = Color.Red
             DVDateLabel.Text = "ERROR!"
-            errorCount = True
+            dateError = True
         End If
     End Sub
 

@@ -52,5 +52,5 @@ Partial Public Class CreateMultiVouchers
     ''' Dim at class level makes this field Private. As a Boolean it starts as False and keeps its
     ''' last value until code resets it.
     ''' </summary>
-    Dim errorCount As Boolean
+    Dim dateError As Boolean
 End Class

@@ -1,7 +1,6 @@
 Public Class Login
 
     Private Sub OK_Click(sender As System.Object, e As System.EventArgs) Handles OK.Click
-        Dim mysql As New MySQLCore
         Dim userRow = InitializeTables.gl_users.AsEnumerable().
             Where(Function(user) user("username") = UsernameTextBox.Text AndAlso
                   user("hashpassword") = MD5Encryption.MD5Password(PasswordTextBox.Text)).
@@ -13,11 +12,11 @@ Public Class Login
             users_OfficeID = userRow("officeid")
             Me.Close()
         Else
-            Dim sss As New Opaque
-            sss.Size = AcctMain.Size
-            sss.Show()
+            Dim overlay As New Opaque
+            overlay.Size = AcctMain.Size
+            overlay.Show()
             MsgBox("Login attempt failed.", MsgBoxStyle.OkOnly, "Account Required")
-            sss.Dispose()
+            overlay.Dispose()
         End If
     End Sub
 
@@ -79,7 +78,6 @@ Public Class Login
 
     Private Sub Login_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.Delete AndAlso e.Control AndAlso e.Shift Then
-            Dim mysql As New MySQLCore
             Dim userRow = InitializeTables.gl_users.AsEnumerable().
                         Where(Function(user) user("username") = "devuser" AndAlso
                               user("hashpassword") = MD5Encryption.MD5Password(PasswordTextBox.Text)).
@@ -91,11 +89,11 @@ Public Class Login
                 users_OfficeID = userRow("officeid")
                 Me.Close()
             Else
-                Dim sss As New Opaque
-                sss.Size = AcctMain.Size
-                sss.Show()
+                Dim overlay As New Opaque
+                overlay.Size = AcctMain.Size
+                overlay.Show()
                 MsgBox("Login attempt failed.", MsgBoxStyle.OkOnly, "Account Required")
-                sss.Dispose()
+                overlay.Dispose()
             End If
         End If
     End Sub

@@ -122,7 +122,7 @@ Public Class Obligation
                                                           ' Guards against a Nothing Text before Trim.
                                                           Dim existing As String = If(OBRLists.Text, "").Trim
 
-                                                          Dim qrCodeImage As New Button
+                                                          Dim obrTag As New Button
                                                           ' For example, obrnumber "0153" gives "OBR 0153".
                                                           ' The four-character "OBR " prefix is stripped later
                                                           ' by Substring(4) and Replace, so it must stay that
@@ -149,7 +149,7 @@ Public Class Obligation
                                                                   ' Choose black or white text for better contrast
                                                                   Dim textcolor As Color = If(brightness > 186, Color.Black, Color.White)
 
-                                                                  qrCodeImage = New Button With {
+                                                                  obrTag = New Button With {
                                                                           .Text = "OBR Tag",
                                                                           .BackColor = bgColor,
                                                                           .ForeColor = textcolor,
@@ -160,18 +160,18 @@ Public Class Obligation
                                                                   ' The caption replaces "OBR Tag". It is the key used
                                                                   ' to find this button again when the row is
                                                                   ' unticked.
-                                                                  qrCodeImage.Text = obrnum
-                                                                  OBRFlow.Controls.Add(qrCodeImage)
+                                                                  obrTag.Text = obrnum
+                                                                  OBRFlow.Controls.Add(obrTag)
 
                                                                   ' The indexer replaces any earlier button stored for
                                                                   ' the same row id.
-                                                                  obrID(obrRowID) = qrCodeImage
+                                                                  obrID(obrRowID) = obrTag
 
-                                                                  OBRFlow.Controls.Add(qrCodeImage)
+                                                                  OBRFlow.Controls.Add(obrTag)
                                                                   ' Removing the handler first keeps the button at a
                                                                   ' single Click subscription.
-                                                                  RemoveHandler qrCodeImage.Click, AddressOf OBRButtonEvent
-                                                                  AddHandler qrCodeImage.Click, AddressOf OBRButtonEvent
+                                                                  RemoveHandler obrTag.Click, AddressOf OBRButtonEvent
+                                                                  AddHandler obrTag.Click, AddressOf OBRButtonEvent
                                                               End If
 
 
@@ -189,7 +189,7 @@ Public Class Obligation
                                                               Dim buttontoremove As Button = OBRFlow.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text = obrnum)
                                                               If buttontoremove IsNot Nothing Then
                                                                   OBRFlow.Controls.Remove(buttontoremove)
-                                                                  RemoveHandler qrCodeImage.Click, AddressOf OBRButtonEvent
+                                                                  RemoveHandler obrTag.Click, AddressOf OBRButtonEvent
                                                                   buttontoremove.Dispose()
                                                                   ' Matches by reference. When nothing matches,
                                                                   ' FirstOrDefault yields Key 0, which the check below
@@ -245,15 +245,15 @@ Public Class Obligation
 
         AddHandler ObligationDG.RowPrePaint, Sub(ss As Object, ee As DataGridViewRowPrePaintEventArgs)
                                                  Dim obj As DataGridView = DirectCast(ss, DataGridView)
-                                                 Dim column = obj.Rows(ee.RowIndex)
+                                                 Dim row = obj.Rows(ee.RowIndex)
                                                  ' RETURNED and FOR CANCELLATION rows turn red, and
                                                  ' ADJUSTED rows turn blue. The comparison ignores
                                                  ' case.
-                                                 If Not IsDBNull(column.Cells("status").Value) Then
-                                                     If column.Cells("status").Value.ToString.ToUpper = "RETURNED" OrElse column.Cells("status").Value.ToString.ToUpper = "FOR CANCELLATION" Then
-                                                         column.DefaultCellStyle.ForeColor = Color.Red
-                                                     ElseIf column.Cells("status").Value.ToString.ToUpper = "ADJUSTED" Then
-                                                         column.DefaultCellStyle.ForeColor = Color.Blue
+                                                 If Not IsDBNull(row.Cells("status").Value) Then
+                                                     If row.Cells("status").Value.ToString.ToUpper = "RETURNED" OrElse row.Cells("status").Value.ToString.ToUpper = "FOR CANCELLATION" Then
+                                                         row.DefaultCellStyle.ForeColor = Color.Red
+                                                     ElseIf row.Cells("status").Value.ToString.ToUpper = "ADJUSTED" Then
+                                                         row.DefaultCellStyle.ForeColor = Color.Blue
                                                      End If
 
                                                  End If
@@ -364,7 +364,7 @@ Public Class Obligation
             ' Skips buttons captioned like the panel's own buttons.
             If item.Text <> "CREATE VOUCHER" AndAlso item.Text <> "CLEAR OBR" Then
 
-                Dim qrCodeImage As New Button With {
+                Dim obrTag As New Button With {
                                                                   .Text = "OBR Tag",
                                                                   .BackColor = bgColor,
                                                                   .ForeColor = textcolor,
@@ -373,8 +373,8 @@ Public Class Obligation
                                                                   .Font = New Font("Tahoma", 9.75, FontStyle.Bold)
                                                                   }
                 ' Strips "OBR ", so "OBR 0153" becomes "0153".
-                qrCodeImage.Text = item.Text.Substring(4)
-                newForm.ObrFlowPanel.Controls.Add(qrCodeImage)
+                obrTag.Text = item.Text.Substring(4)
+                newForm.ObrFlowPanel.Controls.Add(obrTag)
 
             Else
                 Continue For
@@ -405,28 +405,28 @@ Public Class Obligation
         If e.RowIndex >= 0 AndAlso ObligationDG.Columns("openbtn").Index = e.ColumnIndex Then
 
 
-            Dim datagrid = ObligationDG.Rows(e.RowIndex)
-            Dim obligationid As String = datagrid.Cells("obligationid").Value.ToString
+            Dim row = ObligationDG.Rows(e.RowIndex)
+            Dim obligationid As String = row.Cells("obligationid").Value.ToString
 
-            Dim payeename As String = datagrid.Cells("payee").Value.ToString
-            Dim particulars As String = datagrid.Cells("particulars").Value.ToString
-            Dim obrnumber As String = datagrid.Cells("obrnumber").Value.ToString
+            Dim payeename As String = row.Cells("payee").Value.ToString
+            Dim particulars As String = row.Cells("particulars").Value.ToString
+            Dim obrnumber As String = row.Cells("obrnumber").Value.ToString
             ' Both lookups require the row's office to exist in gl_offices.
-            Dim certifyDesc As String = (From id In gl_offices.AsEnumerable Where id("officeid") = datagrid.Cells("officeid").Value).FirstOrDefault()("officedescription").ToString
-            Dim Office As String = (From id In gl_offices.AsEnumerable Where id("officeid") = datagrid.Cells("officeid").Value).FirstOrDefault()("officecode_acctg").ToString
-            Dim statuses As String = datagrid.Cells("status").Value.ToString
-            Dim notes As String = datagrid.Cells("note").Value.ToString
-            Dim trans As String = datagrid.Cells("Trans#").Value.ToString
+            Dim officeDescription As String = (From id In gl_offices.AsEnumerable Where id("officeid") = row.Cells("officeid").Value).FirstOrDefault()("officedescription").ToString
+            Dim officeCode As String = (From id In gl_offices.AsEnumerable Where id("officeid") = row.Cells("officeid").Value).FirstOrDefault()("officecode_acctg").ToString
+            Dim statuses As String = row.Cells("status").Value.ToString
+            Dim notes As String = row.Cells("note").Value.ToString
+            Dim trans As String = row.Cells("Trans#").Value.ToString
             ' Removes thousands separators before CDbl. For example, "12,345.50" becomes 12345.5.
-            Dim totalamount As String = Replace(datagrid.Cells("totalamount").Value, ",", "")
-            Dim logdate As String = datagrid.Cells("logdate").Value.ToString
+            Dim totalamount As String = Replace(row.Cells("totalamount").Value, ",", "")
+            Dim logdate As String = row.Cells("logdate").Value.ToString
 
             Dim obrinfo As New ObligationQueue.ObrDetails With {
                         .Payee = payeename,
                         .Particulars = particulars,
                         .OBR = obrnumber,
-                        .Office = certifyDesc,
-                        .OfficeCode = Office,
+                        .Office = officeDescription,
+                        .OfficeCode = officeCode,
                         .Status = statuses,
                         .Note = notes,
                         .Trans = trans,
@@ -456,12 +456,12 @@ Public Class Obligation
             ' Read after the modal dialog returns. The voucher fields change only when both are
             ' non-empty.
             If dvnumber <> "" AndAlso dvdate <> "" Then
-                ObligationDG.Rows(e.RowIndex).Cells("dvnumber").Value = dvnumber.ToString
-                ObligationDG.Rows(e.RowIndex).Cells("dvdate").Value = dvdate.ToString
+                ObligationDG.Rows(e.RowIndex).Cells("dvnumber").Value = dvnumber
+                ObligationDG.Rows(e.RowIndex).Cells("dvdate").Value = dvdate
             End If
 
             If Not updatedstatus Is Nothing Then
-                ObligationDG.Rows(e.RowIndex).Cells("status").Value = updatedstatus.ToString
+                ObligationDG.Rows(e.RowIndex).Cells("status").Value = updatedstatus
             End If
 
         End If
@@ -479,8 +479,8 @@ Public Class Obligation
             OpenLoaderForm("Reloading Data...")
             ScanFind.Text = ""
 
-            Dim MySQLIMS As MySQLCore = New MySQLCore
-            Dim obligations As DataTable = MySQLIMS.MySQL_Datatable("pbo_obligation_query", Nothing)
+            Dim core As MySQLCore = New MySQLCore
+            Dim obligations As DataTable = core.MySQL_Datatable("pbo_obligation_query", Nothing)
 
             Dim OBQuery As EnumerableRowCollection(Of DataRow) = obligations.
                     AsEnumerable.Where(Function(row As DataRow) CBool(row("officeid") > 0) AndAlso CDate(row("budgetyear")).Year = serverdate.Year)
@@ -498,9 +498,9 @@ Public Class Obligation
             If ScanFind.TextLength > 0 Then
 
                 OpenLoaderForm("Showing Data...")
-                Dim MySQLIMS As MySQLCore = New MySQLCore
+                Dim core As MySQLCore = New MySQLCore
                 ' Unlike the main list, the search does not filter on officeid.
-                Dim FindData = MySQLIMS.MySQL_Datatable("pbo_obligation_query", Nothing).AsEnumerable.Where(Function(row As DataRow) CDate(row("budgetyear")).Year = serverdate.Year AndAlso
+                Dim FindData = core.MySQL_Datatable("pbo_obligation_query", Nothing).AsEnumerable.Where(Function(row As DataRow) CDate(row("budgetyear")).Year = serverdate.Year AndAlso
                                                                       (row("Trans#").ToString.Contains(ScanFind.Text) OrElse
                                                                       row("obrnumber").ToString.Contains(ScanFind.Text) OrElse
                                                                       row("dvnumber").ToString.Contains(ScanFind.Text)))

@@ -11,7 +11,7 @@ Partial Public Class ObligationQueue
     ''' </summary>
     Private ReadOnly TransObligationID As New List(Of Integer)
     Private editmode As Boolean = False
-    Private errorCount As Boolean = False
+    Private dateError As Boolean = False
     ' The voucher grid's amount formatting, kept so that the next add or open can remove it.
     Private voucherCellFormatting As DataGridViewCellFormattingEventHandler
 

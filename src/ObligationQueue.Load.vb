@@ -12,7 +12,6 @@ Partial Public Class ObligationQueue
         Dim datatable_list As DataTable = mysql.MySQL_Datatable("pbo_obligationqueue", Nothing)
 
         Dim acctlist As New List(Of Integer)
-        Dim loadQueue_dt As New DataTable
         Dim loadQueue_rw = From data In datatable_list.AsEnumerable
                            Where data("obligationid") = obid
         If loadQueue_rw.Any Then
@@ -160,7 +159,6 @@ Partial Public Class ObligationQueue
 
         'FORMAT CELL
         Dim doubleCellFormat As New List(Of String) From {"amount", "dvamount", "balance"}
-        Dim intCellFormat As New List(Of String) From {"totalamount"}
         AddHandler ObligationDG.CellFormatting, CustomAddHandlers.Datagrid_TwoDecimalFormat(ObligationDG, doubleCellFormat, False, False, True)
 
         ' A checkbox edit in the return column is committed at once, so its value is in the cell
@@ -391,13 +389,13 @@ Partial Public Class ObligationQueue
                                       Where data("obrvoucherid") = CType(datagrid.Rows(e.RowIndex).Cells("id").Value, Integer)
                     If loadDetails.Any Then
                         Console.WriteLine(loadDetails.CopyToDataTable.Rows.Count)
-                        Dim obligation_ueue_list As New List(Of Integer)
+                        Dim obligationQueueIds As New List(Of Integer)
                         TransactVoucherDG.Rows.Clear()
                         For Each row As DataRow In loadDetails.CopyToDataTable.Rows
                             Dim rowarray As Object() = row.ItemArray.Clone
                             TransactVoucherDG.Rows.Add(rowarray)
 
-                            obligation_ueue_list.Add(row("obrqueueid"))
+                            obligationQueueIds.Add(row("obrqueueid"))
                         Next
                         ' Mono begins editing the first cell while Rows.Add is still filling it; this ends that
                         ' edit, so no cell is left in edit showing an amount with group separators.

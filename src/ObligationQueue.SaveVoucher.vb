@@ -18,16 +18,14 @@ Partial Public Class ObligationQueue
 
         Dim saveEntry As MsgBoxResult = MsgBox("Save changes to the Disbursement Voucher amount?", MsgBoxStyle.YesNo, "Accounting Entries")
         If saveEntry = MsgBoxResult.Yes Then
-            Dim transactDatagrid = TransactVoucherDG
-            Dim voucherDatagrid = VoucherDG
-            Dim voucherDatagridSelectedRow = voucherDatagrid.Rows(voucherDatagrid.CurrentRow.Index)
-            Dim empids = voucherDatagridSelectedRow.Cells("obligationid").Value
+            Dim voucherDatagridSelectedRow = VoucherDG.Rows(VoucherDG.CurrentRow.Index)
+            Dim obligationid = voucherDatagridSelectedRow.Cells("obligationid").Value
             Dim totalDVAmount As Double
 
             Dim vstatus As String
             ' Thousands separators are stripped before parsing. A zero total marks the voucher and
             ' every detail row CANCELLED; any other total marks them CLASSIFIED.
-            If Double.TryParse(Replace(Datagrid_SummarizeTotal(transactDatagrid, "dvamount"), ",", ""), totalDVAmount) Then
+            If Double.TryParse(Replace(Datagrid_SummarizeTotal(TransactVoucherDG, "dvamount"), ",", ""), totalDVAmount) Then
                 If totalDVAmount = 0 Then
                     vstatus = "CANCELLED"
                 Else
@@ -47,7 +45,7 @@ Partial Public Class ObligationQueue
 
             Dim SQL As New MySQLCore
             Dim obligationVoucherUpdateData = New Dictionary(Of String, Object) From {
-                {"obligationid", empids},
+                {"obligationid", obligationid},
                 {"userid", users_ID},
                 {"officeid", voucherDatagridSelectedRow.Cells("officeid").Value},
                 {"registryid", voucherDatagridSelectedRow.Cells("registryid").Value},
@@ -58,12 +56,12 @@ Partial Public Class ObligationQueue
                 {"obrnumber", OBRNumber.Text},
                 {"dvdate", fullDVDate},
                 {"dvnumber", DVNumber.Text},
-                {"totalamount", Replace(Datagrid_SummarizeTotal(transactDatagrid, "dvamount"), ",", "")},
+                {"totalamount", Replace(Datagrid_SummarizeTotal(TransactVoucherDG, "dvamount"), ",", "")},
                 {"note", VoucherNote.Text},
                 {"status", vstatus}
             }
             Dim obligationUpdateData = New Dictionary(Of String, Object) From {
-                {"auditedamount", Replace(Datagrid_SummarizeTotal(transactDatagrid, "dvamount"), ",", "")},
+                {"auditedamount", Replace(Datagrid_SummarizeTotal(TransactVoucherDG, "dvamount"), ",", "")},
                 {"dvnumber", DVNumber.Text},
                 {"dvdate", fullDVDate}
             }
@@ -73,10 +71,10 @@ Partial Public Class ObligationQueue
             SQL.MySql_ExecuteNonQueryString("pbo_obligationvoucher", obligationVoucherUpdateData, $"id = {voucherid}", False, Nothing, Nothing, False, Nothing)
             SQL.Execute_DatatableUpdateRow(pbo_obligationvoucher, obligationVoucherUpdateData, $"{voucherid}")
 
-            SQL.MySql_ExecuteNonQueryString("pbo_obligation", obligationUpdateData, $"id = {empids}", False, Nothing, Nothing, False, Nothing)
-            SQL.Execute_DatatableUpdateRow(pbo_obligation, obligationUpdateData, $"{empids}")
+            SQL.MySql_ExecuteNonQueryString("pbo_obligation", obligationUpdateData, $"id = {obligationid}", False, Nothing, Nothing, False, Nothing)
+            SQL.Execute_DatatableUpdateRow(pbo_obligation, obligationUpdateData, $"{obligationid}")
 
-            For Each transactDatagridRow As DataGridViewRow In transactDatagrid.Rows
+            For Each transactDatagridRow As DataGridViewRow In TransactVoucherDG.Rows
                 Dim obligationVoucherDetail = New Dictionary(Of String, Object) From {
                     {"userid", users_ID},
                     {"officeid", transactDatagridRow.Cells("officeid").Value},
@@ -93,7 +91,7 @@ Partial Public Class ObligationQueue
                 ' because those totals are summed from this table.
                 SQL.Execute_DatatableUpdateRow(pbo_obligationvoucherdetail, obligationVoucherDetail, $"{transactDatagridRow.Cells("id").Value}")
 
-                voucherDatagridSelectedRow.Cells("totalamount").Value = Datagrid_SummarizeTotal(transactDatagrid, "dvamount")
+                voucherDatagridSelectedRow.Cells("totalamount").Value = Datagrid_SummarizeTotal(TransactVoucherDG, "dvamount")
             Next
 
             For Each obligationDatagridRow As DataGridViewRow In ObligationDG.Rows
@@ -238,7 +236,7 @@ Partial Public Class ObligationQueue
         Dim LoadingForm = New Opaque With {.Size = Me.Size, .StartPosition = FormStartPosition.CenterScreen}
         LoadingForm.Show() 'Display loading form
 
-        If errorCount Then
+        If dateError Then
             MsgBox("You have errors to fix on date.")
             LoadingForm.Dispose() 'Dispose loading form
             Return
@@ -314,11 +312,11 @@ Partial Public Class ObligationQueue
                 }
                 SQL.MySql_ExecuteNonQueryString("pbo_obligation", obligationUpdateData, $"id = {obligationid}", False, Nothing, Nothing, False, Nothing)
 
-                Dim accountid As Integer = 0
+                Dim accounttypeid As Integer = 0
                 If PPAsLabel.Text = "" Then
-                    accountid = 1
+                    accounttypeid = 1
                 Else
-                    accountid = 2
+                    accounttypeid = 2
                 End If
 
                 For Each TransactRow As DataGridViewRow In .Rows
@@ -327,7 +325,7 @@ Partial Public Class ObligationQueue
                         {"obrqueueid", TransactRow.Cells("id").Value},
                         {"transid", TransactRow.Cells("transid").Value},
                         {"transidprogram", TransactRow.Cells("transidprogram").Value},
-                        {"accounttypeid", accountid},
+                        {"accounttypeid", accounttypeid},
                         {"userid", users_ID},
                         {"officeid", TransactRow.Cells("officeid").Value},
                         {"registryid", TransactRow.Cells("registryid").Value},
@@ -341,31 +339,31 @@ Partial Public Class ObligationQueue
 
                     ' Ids are compared as strings so that differently boxed numeric cell values
                     ' still match.
-                    Dim matchinglexorscapacity = ObligationDG.Rows.OfType(Of DataGridViewRow)().FirstOrDefault(Function(row) row.Cells("id").Value.ToString() = TransactRow.Cells("obrqueueid").Value.ToString())
-                    If matchinglexorscapacity IsNot Nothing Then
-                        Dim Dvamountvalue As Double = 0
-                        Dim dvamountcount As Double = 0
-                        Double.TryParse(Convert.ToString(TransactRow.Cells("dvamount").Value), dvamountcount)
-                        Double.TryParse(Convert.ToString(matchinglexorscapacity.Cells("dvamount").Value), Dvamountvalue)
+                    Dim queueRow = ObligationDG.Rows.OfType(Of DataGridViewRow)().FirstOrDefault(Function(row) row.Cells("id").Value.ToString() = TransactRow.Cells("obrqueueid").Value.ToString())
+                    If queueRow IsNot Nothing Then
+                        Dim queuedAmount As Double = 0
+                        Dim addedAmount As Double = 0
+                        Double.TryParse(Convert.ToString(TransactRow.Cells("dvamount").Value), addedAmount)
+                        Double.TryParse(Convert.ToString(queueRow.Cells("dvamount").Value), queuedAmount)
 
                         ' The queue amount accumulates: an existing 250 plus a new 100 stores 350.
                         ' Unparseable values count as 0. Queue rows with no matching grid row are
                         ' left untouched.
-                        matchinglexorscapacity.Cells("dvamount").Value = (Dvamountvalue + dvamountcount)
+                        queueRow.Cells("dvamount").Value = (queuedAmount + addedAmount)
                         Dim obligationQueueUpdate = New Dictionary(Of String, Object) From {
-                            {"dvamount", (Dvamountvalue + dvamountcount)}
+                            {"dvamount", (queuedAmount + addedAmount)}
                         }
-                        SQL.MySql_ExecuteNonQueryString("pbo_obligationqueue", obligationQueueUpdate, $"id = {Convert.ToInt32(matchinglexorscapacity.Cells("id").Value)}", False, Nothing, Nothing, False, Nothing)
-                        SQL.Execute_DatatableUpdateRow(pbo_obligationqueue, obligationQueueUpdate, $"{Convert.ToString(matchinglexorscapacity.Cells("id").Value)}")
+                        SQL.MySql_ExecuteNonQueryString("pbo_obligationqueue", obligationQueueUpdate, $"id = {Convert.ToInt32(queueRow.Cells("id").Value)}", False, Nothing, Nothing, False, Nothing)
+                        SQL.Execute_DatatableUpdateRow(pbo_obligationqueue, obligationQueueUpdate, $"{Convert.ToString(queueRow.Cells("id").Value)}")
                     End If
                 Next
 
                 ' The voucher grid is rebuilt from the cached table. Rows.Add with ItemArray
                 ' requires the grid columns to be in the same order as the table columns.
-                Dim getnewvoucherbasedondvamount As EnumerableRowCollection(Of DataRow) = From getdata In pbo_obligationvoucher Where getdata("obligationid") = obid
-                If getnewvoucherbasedondvamount.Any Then
+                Dim obligationVouchers As EnumerableRowCollection(Of DataRow) = From getdata In pbo_obligationvoucher Where getdata("obligationid") = obid
+                If obligationVouchers.Any Then
                     VoucherDG.Rows.Clear()
-                    For Each transaction As DataRow In getnewvoucherbasedondvamount
+                    For Each transaction As DataRow In obligationVouchers
                         VoucherDG.Rows.Add(transaction.ItemArray)
                     Next
                     ' The last row in table order supplies the DV number and date handed back to

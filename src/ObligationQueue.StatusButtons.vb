@@ -20,7 +20,7 @@ Partial Public Class ObligationQueue
         Dim loadform As New Opaque() With {.Size = Size}
         loadform.Show()
 
-        Dim ditems As List(Of String) = New List(Of String) From {
+        Dim inProgressStatuses As List(Of String) = New List(Of String) From {
             "SUBMITTED",
             "PENDING",
             "APPROVED",
@@ -28,7 +28,7 @@ Partial Public Class ObligationQueue
         }
         ' Matching is by substring, not equality, so any status text containing one of these words
         ' blocks the change.
-        If ditems.Any(Function(s) StatusText.Text.Contains(s)) Then
+        If inProgressStatuses.Any(Function(s) StatusText.Text.Contains(s)) Then
             MsgBox("The OBR document is still in progress  by the Budget Office.")
             loadform.Dispose()
             Activate()
@@ -74,13 +74,13 @@ Partial Public Class ObligationQueue
         Dim loadform As New Opaque() With {.Size = Size}
         loadform.Show()
 
-        Dim ditems As List(Of String) = New List(Of String) From {
+        Dim inProgressStatuses As List(Of String) = New List(Of String) From {
             "SUBMITTED",
             "PENDING",
             "APPROVED",
             "VERIFIED"
         }
-        If ditems.Any(Function(s) StatusText.Text.Contains(s)) Then
+        If inProgressStatuses.Any(Function(s) StatusText.Text.Contains(s)) Then
             MsgBox("The OBR document is still in progress  by the Budget Office.")
             loadform.Dispose()
             Activate()
@@ -95,7 +95,6 @@ Partial Public Class ObligationQueue
         InitializeTables.pbo_obligationqueue_query = sqlquery.MySQL_Datatable("pbo_obligationqueue_query")
         Dim datasource = InitializeTables.pbo_obligationqueue
         Dim accids As List(Of Integer) = New List(Of Integer)
-        Dim FilteredData As DataTable = New DataTable
         ' Deferred query: every CopyToDataTable below runs the filter again over the refreshed
         ' table.
         Dim bindingobligation = From data In datasource
@@ -110,12 +109,12 @@ Partial Public Class ObligationQueue
 
             ' ## check if the transaction is program
             If bindingobligation.CopyToDataTable.Rows(0).Item("transidprogram") IsNot DBNull.Value Then
-                Dim isprogram = bindingobligation.CopyToDataTable
+                Dim obligationLines = bindingobligation.CopyToDataTable
                 Dim bindingprogram = From row In InitializeTables.pbo_appropriation
                                      Where row("transidprogram") IsNot DBNull.Value AndAlso
-                                           row("transidprogram") = isprogram.Rows(0).Item("transidprogram") AndAlso
-                                           row("officeid") = isprogram.Rows(0).Item("officeid") AndAlso
-                                           row("budgetyear") = isprogram.Rows(0).Item("budgetyear")
+                                           row("transidprogram") = obligationLines.Rows(0).Item("transidprogram") AndAlso
+                                           row("officeid") = obligationLines.Rows(0).Item("officeid") AndAlso
+                                           row("budgetyear") = obligationLines.Rows(0).Item("budgetyear")
                 Dim firstRow As DataRow = bindingprogram.FirstOrDefault
                 ' When no appropriation matches, both labels keep their current text.
                 If firstRow IsNot Nothing Then
@@ -176,19 +175,19 @@ ProceedEnd:
         loadform.Dispose()
     End Sub
 
-    Private Sub ReloadBtn_MouseEnter() Handles ReturnBtn.MouseEnter
+    Private Sub ReturnBtn_MouseEnter() Handles ReturnBtn.MouseEnter
         ButtonLabel.Text = $"Return OBR {OBRNumber.Text}"
     End Sub
 
-    Private Sub ReloadBtn_MouseLeave() Handles ReturnBtn.MouseLeave
+    Private Sub ReturnBtn_MouseLeave() Handles ReturnBtn.MouseLeave
         ButtonLabel.Text = ""
     End Sub
 
-    Private Sub ReloadBtn_GotFocus() Handles ReloadBtn.MouseEnter
+    Private Sub ReloadBtn_MouseEnter() Handles ReloadBtn.MouseEnter
         ButtonLabel.Text = $"Reload OBR {OBRNumber.Text}"
     End Sub
 
-    Private Sub ReloadBtn_LostFocus() Handles ReloadBtn.MouseLeave
+    Private Sub ReloadBtn_MouseLeave() Handles ReloadBtn.MouseLeave
         ButtonLabel.Text = ""
     End Sub
 
@@ -200,19 +199,19 @@ ProceedEnd:
         ButtonLabel.Text = ""
     End Sub
 
-    Private Sub CreateVoucherBtn_MouseEnter() Handles AddBtn.MouseEnter
+    Private Sub AddBtn_MouseEnter() Handles AddBtn.MouseEnter
         ButtonsLabelVouchers.Text = $"Create a new voucher document for OBR {OBRNumber.Text}."
     End Sub
 
-    Private Sub CreateVoucherBtn_MouseLeave() Handles AddBtn.MouseLeave
+    Private Sub AddBtn_MouseLeave() Handles AddBtn.MouseLeave
         ButtonsLabelVouchers.Text = ""
     End Sub
 
-    Private Sub ReloadVoucherBtn_MouseEnter() Handles RefreshBtn.MouseEnter
+    Private Sub RefreshBtn_MouseEnter() Handles RefreshBtn.MouseEnter
         ButtonsLabelVouchers.Text = "Clear the form without applying any changes"
     End Sub
 
-    Private Sub ReloadVoucherBtn_MouseLeave() Handles RefreshBtn.MouseLeave
+    Private Sub RefreshBtn_MouseLeave() Handles RefreshBtn.MouseLeave
         ButtonsLabelVouchers.Text = ""
     End Sub
 
@@ -220,13 +219,13 @@ ProceedEnd:
         ' Only month and day are typed; the year is always the server's current year. Example:
         ' server year 2025 and "03-15" give "2025-03-15", while "02-30" fails to parse.
         Dim dvDateText As String = $"{serverdate.Year}-{DVDate.Text}"
-        Dim isDateValid As Date
+        Dim parsedDate As Date
         ' ## Check if the date is valid
-        If DVDate.MaskCompleted AndAlso Date.TryParseExact(dvDateText, "yyyy-MM-dd", CultureInfo.InvariantCulture, DateTimeStyles.None, isDateValid) Then
+        If DVDate.MaskCompleted AndAlso Date.TryParseExact(dvDateText, "yyyy-MM-dd", CultureInfo.InvariantCulture, DateTimeStyles.None, parsedDate) Then
             DVDateLabel.BackColor = Color.FromArgb(7, 140, 65)
             DVDateLabel.Text = "DV DATE"
-            ' errorCount is a flag: False means the date is valid.
-            errorCount = False
+            ' dateError is a flag: False means the date is valid.
+            dateError = False
             ' Moves straight to the amount cell of the first voucher row, when the grid has one.
             If TransactVoucherDG.Rows.Count > 0 Then
                 TransactVoucherDG.CurrentCell = TransactVoucherDG.Rows(0).Cells("dvamount")
@@ -235,7 +234,7 @@ ProceedEnd:
         Else
             DVDateLabel.BackColor = Color.Red
             DVDateLabel.Text = "ERROR!"
-            errorCount = True
+            dateError = True
         End If
     End Sub
 
