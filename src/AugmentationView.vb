@@ -153,8 +153,8 @@ Public Class AugmentationView
                                 Dim row1 As DataRow = gl_offices.AsEnumerable.Where(Function(data) data("officeid") = dgr.Cells("officeid").Value).FirstOrDefault
                                 dgr.Cells("office").Value = If(row1?("officeaccronym"), "N/A")
 
-                                Dim row22 As DataRow = gl_accounts.AsEnumerable.Where(Function(data) data("id") = dgr.Cells("accountid").Value).FirstOrDefault
-                                dgr.Cells("account").Value = If(row22 Is Nothing, "N/A", String.Format("{0} - {1}", row22("accountcode"), row22("accountdescription")))
+                                Dim row2 As DataRow = gl_accounts.AsEnumerable.Where(Function(data) data("id") = dgr.Cells("accountid").Value).FirstOrDefault
+                                dgr.Cells("account").Value = If(row2 Is Nothing, "N/A", String.Format("{0} - {1}", row2("accountcode"), row2("accountdescription")))
 
                             Next
 

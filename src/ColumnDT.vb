@@ -14,7 +14,7 @@ Module ColumnDT
         End If
 
         For i As Integer = 0 To list.Count - 1 Step 1
-            datagrid.Columns.Add(list(i).ToString, list(i).ToString)
+            datagrid.Columns.Add(list(i), list(i))
         Next
 
     End Sub

@@ -15,7 +15,7 @@ Public Module CustomAddHandlers
 
         ' The handler keeps grid and cols, so attach it to that grid's CellFormatting event.
         Return Sub(sender As Object, ee As DataGridViewCellFormattingEventArgs)
-                   Dim columnName = grid.Columns(ee.ColumnIndex).Name.ToString
+                   Dim columnName = grid.Columns(ee.ColumnIndex).Name
                    If cols.Contains(columnName) Then
 
                        Dim value As Double
@@ -61,26 +61,26 @@ Public Module CustomAddHandlers
                        End If
                        ' Bold applies to every listed column, even when the value does not parse.
                        If setBold = True Then
-                           Dim TagProperty As String = ee.CellStyle.Font.OriginalFontName
-                           Dim SizeProperty As Single = ee.CellStyle.Font.Size
-                           ee.CellStyle.Font = New Font(TagProperty, SizeProperty, FontStyle.Bold)
+                           Dim fontName As String = ee.CellStyle.Font.OriginalFontName
+                           Dim fontSize As Single = ee.CellStyle.Font.Size
+                           ee.CellStyle.Font = New Font(fontName, fontSize, FontStyle.Bold)
                        End If
                    End If
                End Sub
     End Function
 
     Public Function Datagrid_DateFormat(ByVal grid As DataGridView,
-                                              ByVal cols As List(Of String), ByVal datecol As String) As DataGridViewCellFormattingEventHandler
+                                              ByVal cols As List(Of String), ByVal dateFormat As String) As DataGridViewCellFormattingEventHandler
 
         Return Sub(sender As Object, ee As DataGridViewCellFormattingEventArgs)
-                   Dim columnName = grid.Columns(ee.ColumnIndex).Name.ToString
+                   Dim columnName = grid.Columns(ee.ColumnIndex).Name
                    If cols.Contains(columnName) Then
 
                        Dim value As Date
                        ' A DBNull or unparsable value leaves the cell unformatted. ToUpper
                        ' capitalises month names from patterns such as "MMM".
                        If DateTime.TryParse(If(IsDBNull(ee.Value), "", ee.Value), value) Then
-                           Dim resultStr = value.ToString(datecol).ToUpper
+                           Dim resultStr = value.ToString(dateFormat).ToUpper
                            ee.Value = resultStr
                            ee.FormattingApplied = True
                            ee.CellStyle.Alignment = DataGridViewContentAlignment.MiddleRight

@@ -53,7 +53,7 @@ Partial Public Class ReportBuilder
             ' A missing logo file throws here, before Save, so no workbook is written.
             Dim Imageasbyte As Byte() = File.ReadAllBytes(file2.FullName)
             Dim MS As New System.IO.MemoryStream(Imageasbyte)
-            Dim pic As OfficeOpenXml.Drawing.ExcelPicture = xlWorkSheet.Drawings.AddPicture(String.Format("{0}", My.Settings.LGU), Image.FromStream(MS))
+            Dim pic As OfficeOpenXml.Drawing.ExcelPicture = xlWorkSheet.Drawings.AddPicture(My.Settings.LGU, Image.FromStream(MS))
             pic.SetPosition(0,            ' Row(since 0 based its row 1)
                               10,            ' RowOFfSet
                               2,            ' Column
@@ -77,15 +77,13 @@ Partial Public Class ReportBuilder
             Dim officerows = InitializeTables.gl_offices.AsEnumerable.Where(Function(row) row("officeid") = GlobalVariables.users_OfficeID).FirstOrDefault
             Dim HeaderList = New List(Of String)
             HeaderList.Add("Republic of the Philippines")
-            HeaderList.Add(String.Format("{0}", My.Settings.LGU))
+            HeaderList.Add(My.Settings.LGU)
             HeaderList.Add(String.Format("{0}", officerows("officedescription")))
-            HeaderList.Add(String.Format("{0}", datepop))
-            Dim Headers As New List(Of String)
-            Headers = HeaderList
+            HeaderList.Add(datepop)
             ' Rows 1 to 4 hold the title lines. Row 6 holds the label, and row 8 the column
             ' headers.
-            For Header As Integer = 1 To Headers.Count
-                xlWorkSheet.Cells(Header, 1).Value = Headers(Header - 1)
+            For Header As Integer = 1 To HeaderList.Count
+                xlWorkSheet.Cells(Header, 1).Value = HeaderList(Header - 1)
                 xlWorkSheet.Cells(Header, 1).Style.HorizontalAlignment = ExcelHorizontalAlignment.Center
                 xlWorkSheet.Cells(Header, 1).Style.VerticalAlignment = OfficeOpenXml.Style.ExcelVerticalAlignment.Center
                 xlWorkSheet.Cells(Header, 1).Style.Font.Bold = True
@@ -104,12 +102,11 @@ Partial Public Class ReportBuilder
                 xlWorkSheet.Cells($"A{x}:N{x}").Merge = True
             Next
             xlWorkSheet.Cells("A6:B6").Merge = True
-            Dim dg = New List(Of DataGridView)
-            dg.Add(psgrid)
-            dg.Add(mooegrid)
-            dg.Add(cogrid)
-            dg.Add(fegrid)
-            Dim gridlist = dg
+            Dim gridlist = New List(Of DataGridView)
+            gridlist.Add(psgrid)
+            gridlist.Add(mooegrid)
+            gridlist.Add(cogrid)
+            gridlist.Add(fegrid)
             Dim registries = New List(Of String) From {
                 "PERSONAL SERVICES",
                 "MAINTENANCE AND OTHER OPERATING EXPENSES",
@@ -119,7 +116,7 @@ Partial Public Class ReportBuilder
             ' Row 8 holds the column headers. bodyinclude is the write cursor, starting at row 9.
             Dim headerinclude = 8
             Dim bodyinclude = headerinclude + 1
-            Dim vvstartcellnextcolumnindex = 1
+            Dim headerColumn = 1
             Dim dt2 = New DataTable
             ' One header row serves every section. It is taken from the first grid with columns,
             ' so all grids' tables must share its column order.
@@ -132,19 +129,19 @@ Partial Public Class ReportBuilder
             With dt2
                 For hcolt As Integer = 0 To .Columns.Count - 1
                     If Not hidingcolumns.Contains(.Columns(hcolt).ColumnName) Then
-                        Dim e = xlWorkSheet.Cells(headerinclude, vvstartcellnextcolumnindex)
+                        Dim headerCell = xlWorkSheet.Cells(headerinclude, headerColumn)
                         xlWorkSheet.Row(headerinclude).Height = 25
                         ' budgetyear is shown as YEAR. Every other header shows the raw column
                         ' name.
                         Dim headertext = If(.Columns(hcolt).ColumnName = "budgetyear", "YEAR", .Columns(hcolt).ColumnName)
-                        e.Value = headertext
-                        e.Style.Font.Bold = True
-                        e.Style.Font.Size = 14.5
-                        e.Style.Font.Color.SetColor(System.Drawing.Color.White)
-                        e.Style.Fill.PatternType = ExcelFillStyle.Solid
-                        e.Style.Fill.BackgroundColor.SetColor(ColorTranslator.FromHtml("#1A1E3B"))
-                        e.AutoFitColumns()
-                        vvstartcellnextcolumnindex += 1
+                        headerCell.Value = headertext
+                        headerCell.Style.Font.Bold = True
+                        headerCell.Style.Font.Size = 14.5
+                        headerCell.Style.Font.Color.SetColor(System.Drawing.Color.White)
+                        headerCell.Style.Fill.PatternType = ExcelFillStyle.Solid
+                        headerCell.Style.Fill.BackgroundColor.SetColor(ColorTranslator.FromHtml("#1A1E3B"))
+                        headerCell.AutoFitColumns()
+                        headerColumn += 1
                     End If
                 Next
                 Dim countregistry = 0
@@ -153,7 +150,6 @@ Partial Public Class ReportBuilder
                 bottompanels.Add(mooebottompanel)
                 bottompanels.Add(cobottompanel)
                 bottompanels.Add(febottompanel)
-                Dim bottompanelList = bottompanels
                 ' Grids and bottom panels are paired by index: PS, MOOE, CO, FE. Keep both lists
                 ' in the same order.
                 For grid As Integer = 0 To gridlist.Count - 1
@@ -187,8 +183,8 @@ Partial Public Class ReportBuilder
                         ' The label comes from the registryid values present in the table. If
                         ' several appear, the highest of 1 to 4 wins. If none match, the category
                         ' row stays blank.
-                        For registrypp As Integer = 1 To 4
-                            Dim rowRegistry = dt.AsEnumerable.Where(Function(data) data("registryid") = registrypp).FirstOrDefault
+                        For registryid As Integer = 1 To 4
+                            Dim rowRegistry = dt.AsEnumerable.Where(Function(data) data("registryid") = registryid).FirstOrDefault
                             If rowRegistry IsNot Nothing Then
                                 xlWorkSheet.Cells(bodyinclude - 1, 1).Value = registrydict(rowRegistry("registryid"))
                             End If
@@ -225,12 +221,12 @@ Partial Public Class ReportBuilder
                                 End If
                                 'TOTAL EXPENSE ACCT.'
                                 If xlWorkSheet.Cells(bodyinclude, 3).Value = "TOTAL" Then
-                                    For stlye As Integer = 1 To 15
+                                    For styling As Integer = 1 To 15
                                         xlWorkSheet.Row(bodyinclude).Height = 20
-                                        xlWorkSheet.Cells(bodyinclude, stlye).Style.Font.Bold = True
-                                        xlWorkSheet.Cells(bodyinclude, stlye).Style.Fill.PatternType = ExcelFillStyle.Solid
-                                        xlWorkSheet.Cells(bodyinclude, stlye).Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.LightGray)
-                                        xlWorkSheet.Cells(bodyinclude, stlye).Style.Font.Color.SetColor(System.Drawing.Color.Black)
+                                        xlWorkSheet.Cells(bodyinclude, styling).Style.Font.Bold = True
+                                        xlWorkSheet.Cells(bodyinclude, styling).Style.Fill.PatternType = ExcelFillStyle.Solid
+                                        xlWorkSheet.Cells(bodyinclude, styling).Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.LightGray)
+                                        xlWorkSheet.Cells(bodyinclude, styling).Style.Font.Color.SetColor(System.Drawing.Color.Black)
                                     Next
                                 End If
                             Next
@@ -238,8 +234,8 @@ Partial Public Class ReportBuilder
                             ' below it.
                             If dt.Rows.IndexOf(dt.Rows(row)) = dt.Rows.Count - 1 Then
                                 Dim grandcolumn = 1
-                                For hiddenrows = hidingcolumns.Count + 1 To 15
-                                    If datagrid.Columns(hiddenrows).Visible Then
+                                For columnIndex = hidingcolumns.Count + 1 To 15
+                                    If datagrid.Columns(columnIndex).Visible Then
                                         xlWorkSheet.Cells(bodyinclude + 1, grandcolumn).Style.Font.Bold = True
                                         xlWorkSheet.Cells(bodyinclude + 1, grandcolumn).Style.Fill.PatternType = ExcelFillStyle.Solid
                                         xlWorkSheet.Cells(bodyinclude + 1, grandcolumn).Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.LightGray)
@@ -266,7 +262,7 @@ Partial Public Class ReportBuilder
                                 ' must be a Label.
                                 grandcolumn = 4
 
-                                For Each lbl As Label In bottompanelList(grid).Controls
+                                For Each lbl As Label In bottompanels(grid).Controls
                                     If lbl.Tag IsNot Nothing Then
                                         Dim pv As Double
                                         If Double.TryParse(lbl.Tag.ToString(), pv) Then

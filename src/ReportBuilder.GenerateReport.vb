@@ -116,16 +116,16 @@ Partial Public Class ReportBuilder
                     receivingpanel.Height = 500
                 End If
                 CustomSubs.Datagrid_HideColumn(datagriddata, removecolums.ToArray())
-                Dim centerpanel = panelbottomdictionary(result)
+                Dim bottompanel = panelbottomdictionary(result)
                 Dim bottomlabel = labelbottomdictionary(result)
-                For Each removed In centerpanel.Controls.OfType(Of Label).Where(Function(l) l IsNot bottomlabel).ToList()
+                For Each removed In bottompanel.Controls.OfType(Of Label).Where(Function(l) l IsNot bottomlabel).ToList()
                     removed.Font.Dispose()
                     removed.Dispose()
                 Next
-                centerpanel.Controls.Clear()
+                bottompanel.Controls.Clear()
                 bottomlabel.Text = "GRAND TOTAL"
                 bottomlabel.Font = New Font("Tahoma", 8.75, FontStyle.Bold)
-                centerpanel.BackColor = Color.LightGray
+                bottompanel.BackColor = Color.LightGray
                 Dim x As Integer = datagriddata.Columns("budgetyear").Width + datagriddata.Columns("ACCOUNTS").Width 'sum of previous column before the month start
                 Dim totalwidth As Integer = 0
                 Dim labelcounter As Integer = 1
@@ -161,8 +161,7 @@ Partial Public Class ReportBuilder
                     ' formatted text.
                     ColumnsTotal.Tag = rowsum
                     ColumnsTotal.Name = $"{labelcounter}"
-                    Dim rowlabel As Label = ColumnsTotal
-                    centerpanel.Controls.Add(rowlabel)
+                    bottompanel.Controls.Add(ColumnsTotal)
                     labelcounter += 1
                 Next
             Else
@@ -235,12 +234,12 @@ Partial Public Class ReportBuilder
                     visiblebottomlabels(cntr).Name = "0"
                     visiblebottompanels(cntr).Controls.Add(visiblebottomlabels(cntr))
                     visiblebottompanels(cntr).BackColor = Color.LightGray
-                    Dim reportingperiod As Integer = visiblebottomlabels(cntr).Left
+                    Dim grandTotalLeft As Integer = visiblebottomlabels(cntr).Left
                     totalwidth += visibledgvs(cntr).Columns(i).Width
                     Dim bottomcolumnwidth = visibledgvs(cntr).Columns(i).Width
                     Dim ColumnsTotal As New Label With {
                                 .Width = bottomcolumnwidth,
-                                .Left = reportingperiod + totalwidth,
+                                .Left = grandTotalLeft + totalwidth,
                                 .Text = "0.00",
                                 .TextAlign = ContentAlignment.MiddleRight,
                                 .Height = 30,
@@ -286,7 +285,6 @@ Partial Public Class ReportBuilder
         Dim officedescription As String = Nothing
         If OfficeDG.SelectedRows.Count > 0 Then
             Dim index = OfficeDG.SelectedRows(0).Index
-            Dim mysql As New MySQLCore
             ' Clearing the sector selection leaves the office as the only filter.
             Sectors.SelectedIndex = -1
             Dim officeid = OfficeDG.Rows(index).Cells("officeid").Value
@@ -336,7 +334,6 @@ Partial Public Class ReportBuilder
         acronym = ""
         FilterText.Clear()
         headerlabel = $"SECTORS: {Sectors.Text}"
-        Dim mysql As New MySQLCore
         Dim budgetyear = serverdate.Year
         Dim yr = ReportYr.Text
         Dim year As Object = If(ReportYr.Text = "", budgetyear, yr)
@@ -377,7 +374,6 @@ Partial Public Class ReportBuilder
     Private Sub AllBtn_Click(sender As Object, e As EventArgs) Handles AllBtn.Click
         filtertype = "ALL"
         acronym = ""
-        Dim mysql As New MySQLCore
         Sectors.SelectedIndex = -1
         FilterText.Clear()
         ' The header depends only on whether the LGU setting contains PROVINCIAL, in any letter

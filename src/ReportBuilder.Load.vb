@@ -8,7 +8,7 @@ Imports Bunifu.Framework.UI
 Partial Public Class ReportBuilder
     Inherits System.Windows.Forms.Form
 
-    Private Sub SAAOB_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub ReportBuilder_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim SQLcon As New MySQLCore
         pbo_obligationvoucherdetail = SQLcon.MySQL_Datatable("pbo_obligationvoucherdetail", Nothing)
         pbo_obligationvoucher = SQLcon.MySQL_Datatable("pbo_obligationvoucher", Nothing)
@@ -253,8 +253,6 @@ Partial Public Class ReportBuilder
                                          End If
                                      End Sub
         '----------------------------------------------------------------------------------------------------------------
-        Dim Offices = gl_offices
-        Dim isSortingO As Boolean = False
         '----------------------------------------------------------------------------------------------------------------
         AddHandler FilterText.TextChanged, AddressOf FilterText_TextChanged
 
@@ -295,7 +293,6 @@ Partial Public Class ReportBuilder
         '----------------------------------------------------------------------------------------------------------------
         AddHandler OfficeDG.CellDoubleClick, AddressOf OfficeDG_CellDoubleClick
         AddHandler Sectors.SelectedIndexChanged, AddressOf Sectors_SelectedIndexChanged
-        Dim PSMOGrids As List(Of DataGridView) = New List(Of DataGridView) From {psgrid, mooegrid, cogrid, fegrid}
         For Each g In psgrids
             AddHandler g.CellClick, AddressOf GridClick
         Next

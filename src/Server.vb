@@ -5,20 +5,20 @@ Public Class Server
             CustomSubs.CustomYesNoPrompt("Settings Change", "Do you want to save your server and application details?")
             If YesNoPrompt.YesOption = True Then
 
-                Dim appname As String = Nothing
+                Dim logo As String = Nothing
                 Dim appAcr As String = ""
 
                 ' This must match the LGU item text exactly. Any other text gets templogo.png and
                 ' an empty acronym.
                 Select Case LGU.Text
                     Case "Jalleren City Government"
-                        appname = "CITY.png"
+                        logo = "CITY.png"
                         appAcr = "CBFMIS"
                     Case "Alleria Provincial Government"
-                        appname = "ALLERIA.png"
+                        logo = "ALLERIA.png"
                         appAcr = "PBFMIS"
                     Case Else
-                        appname = "templogo.png"
+                        logo = "templogo.png"
                 End Select
 
                 With My.Settings
@@ -36,7 +36,7 @@ Public Class Server
                     .AppName = AppTitle.Text
                     ' For example, a startup path of C:\App with CITY.png gives
                     ' C:\App\icons\CITY.png.
-                    .Logo = String.Format("{0}\icons\{1}", Application.StartupPath, appname)
+                    .Logo = String.Format("{0}\icons\{1}", Application.StartupPath, logo)
                     .AppAcronym = appAcr
 
                     .Save()
