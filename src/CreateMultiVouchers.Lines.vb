@@ -231,8 +231,8 @@ Partial Public Class CreateMultiVouchers
         Dim ObrButton As Button = DirectCast(sender, Button)
         ' Buttons are matched to obligations by their OBR number, which the tag carries after
         ' "OBR ". With no match, FirstOrDefault gives a default pair whose Key is 0.
-        Dim Obr As Integer = Obligation.obrID.FirstOrDefault(Function(A) A.Value.Text.Substring(4) = ObrButton.Text).Key
-        Dim DetailsData = pbo_obligation.AsEnumerable.Where(Function(a) a("id") = Obr).FirstOrDefault
+        Dim obligationid As Integer = Obligation.obrID.FirstOrDefault(Function(A) A.Value.Text.Substring(4) = ObrButton.Text).Key
+        Dim DetailsData = pbo_obligation.AsEnumerable.Where(Function(a) a("id") = obligationid).FirstOrDefault
         Dim OfficeDetails = gl_offices.AsEnumerable.Where(Function(a) a("officeid") = DetailsData!officeid).FirstOrDefault
         Dim Spcfund As String = DetailsData!spcfundid.ToString
 
@@ -249,7 +249,7 @@ Partial Public Class CreateMultiVouchers
 
 
         ' An obligation with no lines gets an empty table, as CopyToDataTable throws on no rows.
-        Dim QueueRows = pbo_obligationqueue.AsEnumerable.Where(Function(a) a("obligationid") = Obr)
+        Dim QueueRows = pbo_obligationqueue.AsEnumerable.Where(Function(a) a("obligationid") = obligationid)
         Dim Data = If(QueueRows.Any, QueueRows.CopyToDataTable, pbo_obligationqueue.Clone)
         Dim hidecolumn2 As New List(Of String) From {"id", "obligationid", "transid", "userid", "allotmentid", "acctid", "registryid", "transidprogram", "officeid", "budgetyear", "audited", "unobligated", "logdate"}
 

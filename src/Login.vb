@@ -31,14 +31,11 @@ Public Class Login
 
     Private Sub Login_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim logo As String = Nothing
-        Dim acro As String = ""
         Select Case My.Settings.Logo
             Case "Jalleren City Government"
                 logo = "CITY.png"
-                acro = "CBFMIS"
             Case "Alleria Provincial Government"
                 logo = "ALLERIA.png"
-                acro = "PBFMIS"
             Case Else
                 logo = "templogo.png"
         End Select

@@ -412,8 +412,8 @@ Public Class Obligation
             Dim particulars As String = row.Cells("particulars").Value.ToString
             Dim obrnumber As String = row.Cells("obrnumber").Value.ToString
             ' Both lookups require the row's office to exist in gl_offices.
-            Dim officeDescription As String = (From id In gl_offices.AsEnumerable Where id("officeid") = row.Cells("officeid").Value).FirstOrDefault()("officedescription").ToString
-            Dim officeCode As String = (From id In gl_offices.AsEnumerable Where id("officeid") = row.Cells("officeid").Value).FirstOrDefault()("officecode_acctg").ToString
+            Dim officeDescription As String = (From office In gl_offices.AsEnumerable Where office("officeid") = row.Cells("officeid").Value).FirstOrDefault()("officedescription").ToString
+            Dim officeCode As String = (From office In gl_offices.AsEnumerable Where office("officeid") = row.Cells("officeid").Value).FirstOrDefault()("officecode_acctg").ToString
             Dim statuses As String = row.Cells("status").Value.ToString
             Dim notes As String = row.Cells("note").Value.ToString
             Dim trans As String = row.Cells("Trans#").Value.ToString

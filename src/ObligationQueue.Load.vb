@@ -285,7 +285,6 @@ Partial Public Class ObligationQueue
                 ' This index comes from ObligationDG but is used in the TransactVoucherDG row. The
                 ' two line up only while the copied columns keep ObligationDG's order.
                 Dim dvColumnIndex = ObligationDG.Columns("dvamount").Index
-                Dim amountColumnIndex = ObligationDG.Columns("amount").Index
                 Dim balanceColumnIndex = TransactVoucherDG.Columns("balance").Index
                 Dim finalbalanceColumnIndex = TransactVoucherDG.Columns("finalbalance").Index
                 For Each oblicol As DataGridViewColumn In ObligationDG.Columns
@@ -389,13 +388,10 @@ Partial Public Class ObligationQueue
                                       Where data("obrvoucherid") = CType(datagrid.Rows(e.RowIndex).Cells("id").Value, Integer)
                     If loadDetails.Any Then
                         Console.WriteLine(loadDetails.CopyToDataTable.Rows.Count)
-                        Dim obligationQueueIds As New List(Of Integer)
                         TransactVoucherDG.Rows.Clear()
                         For Each row As DataRow In loadDetails.CopyToDataTable.Rows
                             Dim rowarray As Object() = row.ItemArray.Clone
                             TransactVoucherDG.Rows.Add(rowarray)
-
-                            obligationQueueIds.Add(row("obrqueueid"))
                         Next
                         ' Mono begins editing the first cell while Rows.Add is still filling it; this ends that
                         ' edit, so no cell is left in edit showing an amount with group separators.

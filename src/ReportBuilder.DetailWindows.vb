@@ -161,13 +161,11 @@ Partial Public Class ReportBuilder
                         Console.WriteLine(wherestr)
                         Dim datatable1 As DataTable = Dao.MySql_SelectString("id, approid, aronumber, amount, datereleased", "pbo_allotment",, wherestr)
                         Dim total As Double = 0
-                        Dim action As String = ""
                         Dim allotmentdict As New Dictionary(Of String, Object)
                         ' If no allotments were released in the range, only the fixed lines set
                         ' below are shown.
                         If datatable1.Rows.Count > 0 Then
                             total = Datatable_SummarizeTotal(datatable1, "amount")
-                            action = String.Join(", ", datatable1.AsEnumerable().Where(Function(r) r("amount") > 0).Select(Function(r) r("aronumber").ToString()))
                             For i = 0 To datatable1.Rows.Count - 1
                                 ' Only allotments with a positive amount get a line. Zero and
                                 ' negative releases are left out of the list.

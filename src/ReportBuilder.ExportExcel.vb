@@ -152,8 +152,8 @@ Partial Public Class ReportBuilder
                 bottompanels.Add(febottompanel)
                 ' Grids and bottom panels are paired by index: PS, MOOE, CO, FE. Keep both lists
                 ' in the same order.
-                For grid As Integer = 0 To gridlist.Count - 1
-                    Dim datagrid = gridlist.Item(grid)
+                For section As Integer = 0 To gridlist.Count - 1
+                    Dim datagrid = gridlist.Item(section)
                     ' A grid with no rows gets no section: no category row, no data and no grand
                     ' total.
                     If datagrid.Rows.Count > 0 Then
@@ -262,7 +262,7 @@ Partial Public Class ReportBuilder
                                 ' must be a Label.
                                 grandcolumn = 4
 
-                                For Each lbl As Label In bottompanels(grid).Controls
+                                For Each lbl As Label In bottompanels(section).Controls
                                     If lbl.Tag IsNot Nothing Then
                                         Dim pv As Double
                                         If Double.TryParse(lbl.Tag.ToString(), pv) Then

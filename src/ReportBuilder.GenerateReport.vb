@@ -194,10 +194,10 @@ Partial Public Class ReportBuilder
         If accounttypeid = 2 Then
             psgrid.DataSource = Nothing
             psgrid.Rows.Clear()
-            For Each children In psbottompanel.Controls
-                If TypeOf children Is Label Then
-                    Dim labels As Label = DirectCast(children, Label)
-                    labels.ForeColor = psbottompanel.BackColor
+            For Each child In psbottompanel.Controls
+                If TypeOf child Is Label Then
+                    Dim label As Label = DirectCast(child, Label)
+                    label.ForeColor = psbottompanel.BackColor
                 End If
             Next
         Else
@@ -205,13 +205,13 @@ Partial Public Class ReportBuilder
         End If
         ' The totals built in the first loop are removed here and built again, this time with the
         ' GRAND TOTAL label placed under the ACCOUNT CODE column.
-        For Each panels In visiblebottompanels
+        For Each bottompanel In visiblebottompanels
             ' The removed totals are released with their fonts; the GRAND TOTAL label is kept.
-            For Each removed In panels.Controls.OfType(Of Label).Where(Function(l) Not visiblebottomlabels.Contains(l)).ToList()
+            For Each removed In bottompanel.Controls.OfType(Of Label).Where(Function(l) Not visiblebottomlabels.Contains(l)).ToList()
                 removed.Font.Dispose()
                 removed.Dispose()
             Next
-            panels.Controls.Clear()
+            bottompanel.Controls.Clear()
         Next
         ' The visible lists are matched by position, so index cntr picks the grid, bottom label
         ' and bottom panel of one expense class. When the account type is not 1, index 0 is MOOE,

@@ -23,63 +23,63 @@ Partial Public Class ReportBuilder
         ' These five lists are parallel, and each index is one section in the order personal
         ' services, operating expenses, capital outlay, financial expenses. Reordering one list
         ' without the others would mix controls from different sections.
-        Dim pspanels As List(Of Panel) = New List(Of Panel) From {pspanel, mooepanel, copanel, fepanel}
-        Dim psbpanels As List(Of Panel) = New List(Of Panel) From {psbottompanel, mooebottompanel, cobottompanel, febottompanel}
-        Dim psgrids As List(Of DataGridView) = New List(Of DataGridView) From {psgrid, mooegrid, cogrid, fegrid}
-        Dim pslabels As List(Of Label) = New List(Of Label) From {pslabel, mooelabel, colabel, felabel}
-        Dim psblabels As List(Of Label) = New List(Of Label) From {psbottomlabel, mooebottomlabel, cobottomlabel, febottomlabel}
+        Dim panels As List(Of Panel) = New List(Of Panel) From {pspanel, mooepanel, copanel, fepanel}
+        Dim bottompanels As List(Of Panel) = New List(Of Panel) From {psbottompanel, mooebottompanel, cobottompanel, febottompanel}
+        Dim grids As List(Of DataGridView) = New List(Of DataGridView) From {psgrid, mooegrid, cogrid, fegrid}
+        Dim labels As List(Of Label) = New List(Of Label) From {pslabel, mooelabel, colabel, felabel}
+        Dim bottomlabels As List(Of Label) = New List(Of Label) From {psbottomlabel, mooebottomlabel, cobottomlabel, febottomlabel}
 
-        For i As Integer = 0 To pspanels.Count - 1
+        For i As Integer = 0 To panels.Count - 1
             ' The width is taken from the form width once at load, leaving a 40-pixel margin
             ' inside the flow panel.
-            pspanels(i).Width = Me.Width - 40
-            pspanels(i).Height = 500
-            psbpanels(i).Dock = DockStyle.Bottom
-            psbpanels(i).Height = 30
-            psbpanels(i).BorderStyle = BorderStyle.FixedSingle
-            psbpanels(i).BackColor = Color.LightGray
-            pslabels(i).Dock = DockStyle.Top
-            pslabels(i).BackColor = Color.FromArgb(26, 30, 59)
-            pslabels(i).ForeColor = Color.White
-            pslabels(i).TextAlign = ContentAlignment.MiddleLeft
-            pslabels(i).Font = New Font("Tahoma", 12, FontStyle.Bold)
+            panels(i).Width = Me.Width - 40
+            panels(i).Height = 500
+            bottompanels(i).Dock = DockStyle.Bottom
+            bottompanels(i).Height = 30
+            bottompanels(i).BorderStyle = BorderStyle.FixedSingle
+            bottompanels(i).BackColor = Color.LightGray
+            labels(i).Dock = DockStyle.Top
+            labels(i).BackColor = Color.FromArgb(26, 30, 59)
+            labels(i).ForeColor = Color.White
+            labels(i).TextAlign = ContentAlignment.MiddleLeft
+            labels(i).Font = New Font("Tahoma", 12, FontStyle.Bold)
             ' AutoSize must be off, or the label sizes itself to its text and ignores the fixed
             ' height of 30.
-            psblabels(i).AutoSize = False
-            psblabels(i).Height = 30
-            psblabels(i).Font = New Font("Tahoma", 8.75, FontStyle.Bold)
-            psblabels(i).BackColor = Color.LightGray
-            psblabels(i).TextAlign = ContentAlignment.MiddleLeft
-            psblabels(i).ForeColor = Color.Black
-            psgrids(i).Height = 400
-            psgrids(i).Dock = DockStyle.Fill
-            psgrids(i).AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill
-            psgrids(i).RowHeadersVisible = False
+            bottomlabels(i).AutoSize = False
+            bottomlabels(i).Height = 30
+            bottomlabels(i).Font = New Font("Tahoma", 8.75, FontStyle.Bold)
+            bottomlabels(i).BackColor = Color.LightGray
+            bottomlabels(i).TextAlign = ContentAlignment.MiddleLeft
+            bottomlabels(i).ForeColor = Color.Black
+            grids(i).Height = 400
+            grids(i).Dock = DockStyle.Fill
+            grids(i).AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill
+            grids(i).RowHeadersVisible = False
             ' Only vertical scrolling is needed because Fill column sizing keeps every column
             ' inside the grid width.
-            psgrids(i).ScrollBars = ScrollBars.Vertical
-            psgrids(i).RowTemplate.Height = 30
-            psgrids(i).ColumnHeadersHeight = 40
-            psgrids(i).ColumnHeadersDefaultCellStyle.Font = New Font("Tahoma", 9.75, FontStyle.Bold)
-            psgrids(i).BackgroundColor = Color.White
-            psgrids(i).BringToFront()
-            psgrids(i).ReadOnly = True
+            grids(i).ScrollBars = ScrollBars.Vertical
+            grids(i).RowTemplate.Height = 30
+            grids(i).ColumnHeadersHeight = 40
+            grids(i).ColumnHeadersDefaultCellStyle.Font = New Font("Tahoma", 9.75, FontStyle.Bold)
+            grids(i).BackgroundColor = Color.White
+            grids(i).BringToFront()
+            grids(i).ReadOnly = True
             ' The grid is added before the label and bottom panel because WinForms lays out docked
             ' controls from the last added to the first. The Top label and Bottom panel claim
             ' their edges first, and the Fill grid takes what is left. Adding the grid later would
             ' let it run under them.
-            pspanels(i).Controls.Add(psgrids(i))
-            pspanels(i).Controls.Add(pslabels(i))
-            psbpanels(i).Controls.Add(psblabels(i))
-            pspanels(i).Controls.Add(psbpanels(i))
-            RegistryFlowPanel.Controls.Add(pspanels(i))
+            panels(i).Controls.Add(grids(i))
+            panels(i).Controls.Add(labels(i))
+            bottompanels(i).Controls.Add(bottomlabels(i))
+            panels(i).Controls.Add(bottompanels(i))
+            RegistryFlowPanel.Controls.Add(panels(i))
         Next
         Custom_ComboBoxDatasource(Sectors, gl_sectors, "sectorname", "sectorname", -1)
         Custom_ComboBoxDatasource(AcctType, gl_accounttype, "accounttype", "accounttype", -1)
         ' The same header list feeds the two-decimal formatter and Datagrid_DisableColumn, so both
         ' always act on the same columns. A column renamed elsewhere must be renamed here too.
         Dim AccountTableHeader As New List(Of String) From {"ORIGINAL APPROPRIATION", "ACTUAL APPROPRIATION", "ALLOTMENT", "OBLIGATION", "DISBURSEMENT", "AUG. TO", "AUG. FROM", "AUGMENTATION", "SUPPLEMENTAL", "SAVINGS", "ALLOTMENT BALANCE", "UNOBLIGATED BALANCE"}
-        For Each g In psgrids
+        For Each g In grids
             ' Datagrid_TwoDecimalFormat is called once per grid, and its return value is the
             ' handler attached to that grid's CellFormatting.
             AddHandler g.CellFormatting, Datagrid_TwoDecimalFormat(g, AccountTableHeader, False, True, False)
@@ -293,7 +293,7 @@ Partial Public Class ReportBuilder
         '----------------------------------------------------------------------------------------------------------------
         AddHandler OfficeDG.CellDoubleClick, AddressOf OfficeDG_CellDoubleClick
         AddHandler Sectors.SelectedIndexChanged, AddressOf Sectors_SelectedIndexChanged
-        For Each g In psgrids
+        For Each g In grids
             AddHandler g.CellClick, AddressOf GridClick
         Next
     End Sub
