@@ -15,9 +15,9 @@ Partial Public Class ReportBuilder
         Public clickedRow As ClickedRow
 
         ''' <summary>
-        ''' Row filter for entries. It matches acctid against clickedRow.acctid and scopes by filtertype
-        ''' to the sorted office or to clickedRow.registryid (for sectors, of the sector's offices). It
-        ''' is limited to budgetyear or to the date range.
+        ''' Row filter for entries. It matches acctid against clickedRow.acctid and scopes by
+        ''' filtertype to the sorted office or to clickedRow.registryid (for sectors, of the sector's
+        ''' offices). It is limited to budgetyear or to the date range.
         ''' </summary>
         Friend Function AccountEntry(data As DataRow) As Boolean
             Select Case clickedRow.report.filtertype
@@ -196,8 +196,8 @@ Partial Public Class ReportBuilder
             Dim rowScope As ObligationGridRow = Nothing
             If grid.Rows.Count > 0 Then
                 For Each currentRow As DataGridViewRow In grid.Rows
-                    ' A fresh ObligationGridRow per row gives each predicate its own row reference for the
-                    ' lookups that follow.
+                    ' A fresh ObligationGridRow per row gives each predicate its own row reference
+                    ' for the lookups that follow.
                     rowScope = New ObligationGridRow(rowScope)
                     rowScope.row = currentRow
                     Dim offices As EnumerableRowCollection(Of DataRow) = InitializeTables.gl_offices.AsEnumerable().Where(AddressOf rowScope.OfficeOfRow)
